@@ -1,0 +1,49 @@
+Partial Class Frm_JaldaVo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_Grafik As ToolStripMenuItem
+    Friend WithEvents mnu_GrafSkal As ToolStripMenuItem
+    Friend WithEvents tb_GrafSkal As ToolStripButton
+    Friend WithEvents tb_GrafRot As ToolStripButton
+    Friend WithEvents mnu_GrafRot As ToolStripMenuItem
+    Friend WithEvents ts_obj As ToolStrip
+    Friend WithEvents mnu_Objekt As ToolStripMenuItem
+    Friend WithEvents tb_ScrRbAusschn As ToolStripButton
+    Friend WithEvents mnu_Ansicht As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZoom As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0025 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0050 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0075 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0100 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0150 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0200 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0300 As ToolStripMenuItem
+    Friend WithEvents mnu_ScrZ0500 As ToolStripMenuItem
+    Friend WithEvents mnu_AnsAkt As ToolStripMenuItem
+    Friend WithEvents mnu_AnsGitter As ToolStripMenuItem
+    Friend WithEvents mnu_DatLoeschAlle As ToolStripMenuItem
+    Friend WithEvents tab_scr As TabControl
+    Friend WithEvents tab_Neu As TabPage
+    Friend WithEvents imgL As ImageList
+    Friend WithEvents tb_ScrRbTab As ToolStripButton
+    Friend WithEvents tab_1 As TabPage
+    Friend WithEvents pnl_pic As Panel
+    Friend WithEvents tb_ScrMagR As ToolStripButton
+    Friend WithEvents tb_ScrMagE As ToolStripButton
+    Friend WithEvents tb_ScrRbHori As ToolStripButton
+    Friend WithEvents tb_ScrRbVert As ToolStripButton
+    Friend WithEvents grp_ScreenshotDef As GroupBox
+    Friend WithEvents grp_ScreenshotMake As GroupBox
+    Friend WithEvents mnu_AnsSymb As ToolStripMenuItem
+    Friend WithEvents mnu_AnsSymbStd As ToolStripMenuItem
+    Friend WithEvents mnu_AnsSymbGraf As ToolStripMenuItem
+    Friend WithEvents mnu_AnsSymbRhm As ToolStripMenuItem
+    Friend WithEvents opt_ScrScreen As RadioButton
+    Friend WithEvents opt_ScrArea As RadioButton
+    Friend WithEvents opt_ScrWindow As RadioButton
+    Friend WithEvents opt_ScrElem As RadioButton
+    Friend WithEvents chk_Cursor As CheckBox
+    Friend WithEvents chk_CountDown As CheckBox
+    Friend WithEvents chk_CountDAnzeige As CheckBox
+    Friend WithEvents lbl_SekInfo As Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class Frm_JaldaVo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnu_ScrAusfuehren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbl_InfoElemAusgeblendet As System.Windows.Forms.Label
+    Friend WithEvents ts_Scr As System.Windows.Forms.ToolStrip
+    Friend WithEvents tb_ScrScreen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrWindow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrArea As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrElem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tb_ScrCDZeit As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents mnu_AnsMini As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_AnsInfobereich As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tb_ScrRbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tb_ScrStart As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnu_AnsSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_AnsSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tb_ScrProp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnu_ScrOpt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tb_ScrRbRhm As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnu_DatSpeichRhm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents stb_ScrCDAnz As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stb_ScrCDSek As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stb_ScrCD As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents stb_ScrCur As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mnu_ScrArt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_BearbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnu_ScrRb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ScrRbRhm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ScrRbAusschn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ScrRbTab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ScrRbHori As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_ScrRbVert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ts_Ansicht As System.Windows.Forms.ToolStrip
+    Friend WithEvents tb_ScrZoomMinus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrZoomWert As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents tb_ScrZoomPlus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_Sep4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tb_ScrZoomOptAuto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_ScrZoomOptAkt As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tb_AnsGitter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnu_AnsSymbAns As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu_DatSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tb_ExtProg As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tb_ExtProg1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tb_ExtProg2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tb_ExtProg3 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,60 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Public Class Frm_Opt
+    Inherits System.Windows.Forms.Form
+
+    'Wird vom Windows Form-Designer benötigt.
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents lbl_ProgRegVorFarbe As System.Windows.Forms.Label
+    Friend WithEvents chk_ProgRegVorUnten As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_SpIconAnzeige As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_SpDialogIconAnz As System.Windows.Forms.Label
+    Friend WithEvents pic_ProgExtVorlage As System.Windows.Forms.PictureBox
+    Friend WithEvents pic_AnsRhmIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents pic_AnsGitterIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents pic_AnsMagRIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents pic_AnsMagEIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents grp_AnsInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents lbl_AnsInfo As System.Windows.Forms.Label
+    Friend WithEvents lbl_AllgAutoZurueck As System.Windows.Forms.Label
+    Friend WithEvents chk_RueckSetz As System.Windows.Forms.CheckBox
+    Friend WithEvents grp_Zuruecksetzen As System.Windows.Forms.GroupBox
+    Friend WithEvents grp_AllgUndo As System.Windows.Forms.GroupBox
+    ''' <summary>
+    ''' NumericUpDown.Value is Decimal, so reading it as an undo depth needs a conversion. Minimum
+    ''' and Maximum bound what the user can enter, and setting Value outside them in code throws
+    ''' ArgumentOutOfRangeException.
+    ''' </summary>
+    Friend WithEvents nup_Undo As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbl_undo As System.Windows.Forms.Label
+    ''' <summary>
+    ''' These three lines name their types without the System.Windows.Forms prefix. They compile
+    ''' only while that namespace is imported for the file or the project.
+    ''' </summary>
+    Friend WithEvents grp_OptZurueck As GroupBox
+    Friend WithEvents lbl_OptZurueck As Label
+    Friend WithEvents chk_AnsZoomVariabel As CheckBox
+
+    ''' <summary>
+    ''' Arrays declared without bounds are Nothing until they are assigned or ReDim'd. Reading
+    ''' Length or an element before then throws NullReferenceException.
+    ''' </summary>
+    Private _hotKeyUebergeben() As String
+    ''' <summary>
+    ''' Int16 elements hold only -32768 to 32767. Converting a larger Integer, such as
+    ''' CShort(40000), throws OverflowException.
+    ''' </summary>
+    Private _hotKeyID() As Int16
+
+
+    ''' <summary>
+    ''' Dim at class level declares a Private field, so this field and the three below are as
+    ''' private as the Private fields above. hotKeyListe is Nothing until it is assigned.
+    ''' </summary>
+    Dim hotKeyListe() As String
+
+    ''' <summary>
+    ''' A Char field holds ChrW(0) until it is set.
+    ''' </summary>
+    Dim vtr As Char
+End Class
