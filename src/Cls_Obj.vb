@@ -11,6 +11,12 @@ Public Class Cls_Obj
     RUBBERBOX = 1
     RECHTECK = 2
   End Enum
+  ''' <summary>
+  ''' Werte von Status: RUBBEREND = Auswahlrahmen fertig aufgezogen.
+  ''' </summary>
+  Enum PicMode As Byte
+    RUBBEREND = 2
+  End Enum
   Private ReadOnly _objArt As ObjektArt
   Private ReadOnly _gr As System.Drawing.Graphics
   Private _sichtbar As Boolean

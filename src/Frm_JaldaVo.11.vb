@@ -635,31 +635,31 @@ Partial Public Class Frm_JaldaVo
 
             'Externe Programme
             mldg = "Externe Programme: Pfad 'externes Programm 1'"
-            FrmOpt_Referenz.txt_ProgExtPfad1.Text = sett.Pfad(0)
+            FrmOpt_Referenz.txt_ProgExtPfad1.Text = sett(0, 0)
 
             mldg = "Externe Programme: Bezeichnung 'externes Programm 1'"
-            FrmOpt_Referenz.txt_ProgExtBez1.Text = sett.Bezeichnung(0)
+            FrmOpt_Referenz.txt_ProgExtBez1.Text = sett(0, 1)
 
             mldg = "Externe Programme: Parameter 'externes Programm 1'"
-            FrmOpt_Referenz.txt_ProgExtParam1.Text = sett.Parameter(0)
+            FrmOpt_Referenz.txt_ProgExtParam1.Text = sett(0, 2)
 
             mldg = "Externe Programme: Pfad 'externes Programm 2'"
-            FrmOpt_Referenz.txt_ProgExtPfad2.Text = sett.Pfad(1)
+            FrmOpt_Referenz.txt_ProgExtPfad2.Text = sett(1, 0)
 
             mldg = "Externe Programme: Bezeichnung 'externes Programm 2'"
-            FrmOpt_Referenz.txt_ProgExtBez2.Text = sett.Bezeichnung(1)
+            FrmOpt_Referenz.txt_ProgExtBez2.Text = sett(1, 1)
 
             mldg = "Externe Programme: Parameter 'externes Programm 2'"
-            FrmOpt_Referenz.txt_ProgExtParam2.Text = sett.Parameter(1)
+            FrmOpt_Referenz.txt_ProgExtParam2.Text = sett(1, 2)
 
             mldg = "Externe Programme: Pfad 'externes Programm 3'"
-            FrmOpt_Referenz.txt_ProgExtPfad3.Text = sett.Pfad(2)
+            FrmOpt_Referenz.txt_ProgExtPfad3.Text = sett(2, 0)
 
             mldg = "Externe Programme: Bezeichnung 'externes Programm 3'"
-            FrmOpt_Referenz.txt_ProgExtBez3.Text = sett.Bezeichnung(2)
+            FrmOpt_Referenz.txt_ProgExtBez3.Text = sett(2, 1)
 
             mldg = "Externe Programme: Parameter 'externes Programm 3'"
-            FrmOpt_Referenz.txt_ProgExtParam3.Text = sett.Parameter(2)
+            FrmOpt_Referenz.txt_ProgExtParam3.Text = sett(2, 2)
 
             'Pfade für gültige Programme ggfw. Icons und Dateibeschreibung einlesen
             Dim iInd As Integer
@@ -667,8 +667,8 @@ Partial Public Class Frm_JaldaVo
             ' "Parameter 'externes Programm 3'". An empty or nonexistent path leaves the icon box
             ' unchanged.
             For iInd = 0 To 2
-                If sett.Pfad(iInd) <> String.Empty Then
-                    Dim ProgDatei As String = sett.Pfad(iInd)
+                If sett(iInd, 0) <> String.Empty Then
+                    Dim ProgDatei As String = sett(iInd, 0)
                     If File.Exists(ProgDatei) Then
                         Dim fi_Datei As Cls_FileInfo = New Cls_FileInfo(ProgDatei)
                         If iInd = 0 Then

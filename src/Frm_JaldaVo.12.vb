@@ -370,35 +370,35 @@ Partial Public Class Frm_JaldaVo
 
                     If sett.Anzeige_Minimieren Then
                         'Standard
-                        sett.set_Symbolleiste_Position(0, 0, 188)
-                        sett.set_Symbolleiste_Position(0, 1, 24)
-                        sett.set_Symbolleiste_Position(0, 2, 0)
+                        sett.Symbolleiste_Position(0, 0) = 188
+                        sett.Symbolleiste_Position(0, 1) = 24
+                        sett.Symbolleiste_Position(0, 2) = 0
                         'Ansicht
-                        sett.set_Symbolleiste_Position(1, 0, 363)
-                        sett.set_Symbolleiste_Position(1, 1, 24)
-                        sett.set_Symbolleiste_Position(1, 2, 0)
+                        sett.Symbolleiste_Position(1, 0) = 363
+                        sett.Symbolleiste_Position(1, 1) = 24
+                        sett.Symbolleiste_Position(1, 2) = 0
                     Else
                         'Standard
-                        sett.set_Symbolleiste_Position(0, 0, 4)
-                        sett.set_Symbolleiste_Position(0, 1, 24)
-                        sett.set_Symbolleiste_Position(0, 2, 0)
+                        sett.Symbolleiste_Position(0, 0) = 4
+                        sett.Symbolleiste_Position(0, 1) = 24
+                        sett.Symbolleiste_Position(0, 2) = 0
                         'Ansicht
-                        sett.set_Symbolleiste_Position(1, 0, 270)
-                        sett.set_Symbolleiste_Position(1, 1, 24)
-                        sett.set_Symbolleiste_Position(1, 2, 0)
+                        sett.Symbolleiste_Position(1, 0) = 270
+                        sett.Symbolleiste_Position(1, 1) = 24
+                        sett.Symbolleiste_Position(1, 2) = 0
                     End If
                     'Grafik
-                    sett.set_Symbolleiste_Position(2, 0, 3)
-                    sett.set_Symbolleiste_Position(2, 1, 0)
-                    sett.set_Symbolleiste_Position(2, 2, 1)
+                    sett.Symbolleiste_Position(2, 0) = 3
+                    sett.Symbolleiste_Position(2, 1) = 0
+                    sett.Symbolleiste_Position(2, 2) = 1
                     'Rahmen
-                    sett.set_Symbolleiste_Position(3, 0, 84)
-                    sett.set_Symbolleiste_Position(3, 1, 0)
-                    sett.set_Symbolleiste_Position(3, 2, 1)
+                    sett.Symbolleiste_Position(3, 0) = 84
+                    sett.Symbolleiste_Position(3, 1) = 0
+                    sett.Symbolleiste_Position(3, 2) = 1
                     'Extras
-                    sett.set_Symbolleiste_Position(4, 0, 3)
-                    sett.set_Symbolleiste_Position(4, 1, 24)
-                    sett.set_Symbolleiste_Position(4, 2, 0)
+                    sett.Symbolleiste_Position(4, 0) = 3
+                    sett.Symbolleiste_Position(4, 1) = 24
+                    sett.Symbolleiste_Position(4, 2) = 0
 
                     ' The positions stored above only take effect on the toolbars once this call
                     ' runs.
@@ -434,32 +434,32 @@ Partial Public Class Frm_JaldaVo
                 'Hot Keys
 
                 'Screenshot: Aufnahme starten
-                sett.set_HotKey(0, 0, .chk_HKScrOK.Checked.ToString)
-                sett.set_HotKey(0, 1, .chk_HKScrALT.Checked.ToString)
-                sett.set_HotKey(0, 2, .chk_HKScrSTRG.Checked.ToString)
-                sett.set_HotKey(0, 3, .chk_HKScrUMSCH.Checked.ToString)
-                sett.set_HotKey(0, 4, .cbo_HKScrHotKey.Text.ToString)
+                sett.HotKey(0, 0) = .chk_HKScrOK.Checked.ToString
+                sett.HotKey(0, 1) = .chk_HKScrALT.Checked.ToString
+                sett.HotKey(0, 2) = .chk_HKScrSTRG.Checked.ToString
+                sett.HotKey(0, 3) = .chk_HKScrUMSCH.Checked.ToString
+                sett.HotKey(0, 4) = .cbo_HKScrHotKey.Text.ToString
 
                 'Screenshot:'Fensteraufnahme
-                sett.set_HotKey(1, 0, .chk_HKWindOK.Checked.ToString)
-                sett.set_HotKey(1, 1, .chk_HKWindALT.Checked.ToString)
-                sett.set_HotKey(1, 2, .chk_HKWindSTRG.Checked.ToString)
-                sett.set_HotKey(1, 3, .chk_HKWindUMSCH.Checked.ToString)
-                sett.set_HotKey(1, 4, .cbo_HKWindHotKey.Text.ToString)
+                sett.HotKey(1, 0) = .chk_HKWindOK.Checked.ToString
+                sett.HotKey(1, 1) = .chk_HKWindALT.Checked.ToString
+                sett.HotKey(1, 2) = .chk_HKWindSTRG.Checked.ToString
+                sett.HotKey(1, 3) = .chk_HKWindUMSCH.Checked.ToString
+                sett.HotKey(1, 4) = .cbo_HKWindHotKey.Text.ToString
 
                 'Screenshot: 'Elementaufnahme'
-                sett.set_HotKey(2, 0, .chk_HKElemOK.Checked.ToString)
-                sett.set_HotKey(2, 1, .chk_HKElemALT.Checked.ToString)
-                sett.set_HotKey(2, 2, .chk_HKElemSTRG.Checked.ToString)
-                sett.set_HotKey(2, 3, .chk_HKElemUMSCH.Checked.ToString)
-                sett.set_HotKey(2, 4, .cbo_HKElemHotKey.Text.ToString)
+                sett.HotKey(2, 0) = .chk_HKElemOK.Checked.ToString
+                sett.HotKey(2, 1) = .chk_HKElemALT.Checked.ToString
+                sett.HotKey(2, 2) = .chk_HKElemSTRG.Checked.ToString
+                sett.HotKey(2, 3) = .chk_HKElemUMSCH.Checked.ToString
+                sett.HotKey(2, 4) = .cbo_HKElemHotKey.Text.ToString
 
                 'Screenshot: 'Bereichaufnahme'
-                sett.set_HotKey(3, 0, .chk_HKAreaOK.Checked.ToString)
-                sett.set_HotKey(3, 1, .chk_HKAreaALT.Checked.ToString)
-                sett.set_HotKey(3, 2, .chk_HKAreaSTRG.Checked.ToString)
-                sett.set_HotKey(3, 3, .chk_HKAreaUMSCH.Checked.ToString)
-                sett.set_HotKey(3, 4, .cbo_HKAreaHotKey.Text.ToString)
+                sett.HotKey(3, 0) = .chk_HKAreaOK.Checked.ToString
+                sett.HotKey(3, 1) = .chk_HKAreaALT.Checked.ToString
+                sett.HotKey(3, 2) = .chk_HKAreaSTRG.Checked.ToString
+                sett.HotKey(3, 3) = .chk_HKAreaUMSCH.Checked.ToString
+                sett.HotKey(3, 4) = .cbo_HKAreaHotKey.Text.ToString
 
                 'Hot keys aktualisieren
                 HotKeysAktualisieren()

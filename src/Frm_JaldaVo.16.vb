@@ -31,5 +31,20 @@ Partial Public Class Frm_JaldaVo
         GEAENDERT
     End Enum
 
+    ''' <summary>
+    ''' Status des Auswahlrahmens (objRb.Status): 0 = kein Rahmen, 1 = wird aufgezogen, 2 = erfasst.
+    ''' </summary>
+    Private Enum AuswahlrahmenStatus As Byte
+        Keiner
+        Aufziehen
+        Erfassen
+    End Enum
+
+    ''' <summary>
+    ''' undoID für Undo_speichern, siehe Select Case dort.
+    ''' </summary>
+    Private Enum UndoMethode As Integer
+        UndoFensterLoeschenPosition_minus1 = 1
+    End Enum
 
 End Class

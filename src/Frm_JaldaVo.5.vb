@@ -254,23 +254,23 @@ Partial Public Class Frm_JaldaVo
         tempwert = tempwert + 1
         ' Two-dimensional settings are flattened row by row: RegZuletzt takes slots 25 to 33,
         ' Symbolleiste_Position 53 to 67 and HotKey 79 to 98.
-        tempSett(tempwert) = sett.RegZuletzt(0, 0).ToString
+        tempSett(tempwert) = sett.ExtProg(0, 0).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(0, 1).ToString
+        tempSett(tempwert) = sett.ExtProg(0, 1).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(0, 2).ToString
+        tempSett(tempwert) = sett.ExtProg(0, 2).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(1, 0).ToString
+        tempSett(tempwert) = sett.ExtProg(1, 0).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(1, 1).ToString
+        tempSett(tempwert) = sett.ExtProg(1, 1).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(1, 2).ToString
+        tempSett(tempwert) = sett.ExtProg(1, 2).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(2, 0).ToString
+        tempSett(tempwert) = sett.ExtProg(2, 0).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(2, 1).ToString
+        tempSett(tempwert) = sett.ExtProg(2, 1).ToString
         tempwert = tempwert + 1
-        tempSett(tempwert) = sett.RegZuletzt(2, 2).ToString
+        tempSett(tempwert) = sett.ExtProg(2, 2).ToString
         tempwert = tempwert + 1
         tempSett(tempwert) = sett.NurPrimaer.ToString
         tempwert = tempwert + 1

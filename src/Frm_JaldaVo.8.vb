@@ -377,7 +377,7 @@ Partial Public Class Frm_JaldaVo
                     ' x. Aktuli nach Größe des Auswahlrechtecks prüfen, ob eine sinnvolle Grafikgröße möglich ist
                     Dim rcRb As New Rectangle(0, 0, 0, 0)
                     ' A False result ends the copy without any message.
-                    If AuswahlrahmenInhaltUebernehmen(rcRb, 0) = False Then
+                    If AuswahlrahmenInhaltUebernehmen(rcRb, 0, String.Empty, Nothing, Nothing, Nothing, Nothing) = False Then
                         Exit Sub
                     Else
                         Auswahlrahmen_Pruefen(rcRb)

@@ -1,4 +1,3 @@
-Imports JaldaVo.modGlobalFunctions
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 

@@ -34,27 +34,4 @@ Partial Public Class Frm_Opt
     Friend WithEvents grp_OptZurueck As GroupBox
     Friend WithEvents lbl_OptZurueck As Label
     Friend WithEvents chk_AnsZoomVariabel As CheckBox
-
-    ''' <summary>
-    ''' Arrays declared without bounds are Nothing until they are assigned or ReDim'd. Reading
-    ''' Length or an element before then throws NullReferenceException.
-    ''' </summary>
-    Private _hotKeyUebergeben() As String
-    ''' <summary>
-    ''' Int16 elements hold only -32768 to 32767. Converting a larger Integer, such as
-    ''' CShort(40000), throws OverflowException.
-    ''' </summary>
-    Private _hotKeyID() As Int16
-
-
-    ''' <summary>
-    ''' Dim at class level declares a Private field, so this field and the three below are as
-    ''' private as the Private fields above. hotKeyListe is Nothing until it is assigned.
-    ''' </summary>
-    Dim hotKeyListe() As String
-
-    ''' <summary>
-    ''' A Char field holds ChrW(0) until it is set.
-    ''' </summary>
-    Dim vtr As Char
 End Class

@@ -230,39 +230,39 @@ Partial Public Class frm_JaldaVo
                             ElseIf eigName = "ExternesProgramm1_Pfad" Then
                                 ' Row n holds external program n+1. Column 0 is _Pfad, column 1 is
                                 ' _Bez and column 2 is _Param.
-                                sett.tempExProgramme(0, 0) = reader.ReadString
+                                sett.ExtProg(0, 0) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm1_Bez" Then
-                                sett.tempExProgramme(0, 1) = reader.ReadString
+                                sett.ExtProg(0, 1) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm1_Param" Then
-                                sett.tempExProgramme(0, 2) = reader.ReadString
+                                sett.ExtProg(0, 2) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm2_Pfad" Then
-                                sett.tempExProgramme(1, 0) = reader.ReadString
+                                sett.ExtProg(1, 0) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm2_Bez" Then
-                                sett.tempExProgramme(1, 1) = reader.ReadString
+                                sett.ExtProg(1, 1) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm2_Param" Then
-                                sett.tempExProgramme(1, 2) = reader.ReadString
+                                sett.ExtProg(1, 2) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm3_Pfad" Then
-                                sett.tempExProgramme(2, 0) = reader.ReadString
+                                sett.ExtProg(2, 0) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm3_Bez" Then
-                                sett.tempExProgramme(2, 1) = reader.ReadString
+                                sett.ExtProg(2, 1) = reader.ReadString
                                 AnzStandard += 1
 
                             ElseIf eigName = "ExternesProgramm3_Param" Then
-                                sett.tempExProgramme(2, 2) = reader.ReadString
+                                sett.ExtProg(2, 2) = reader.ReadString
                                 AnzStandard += 1
 
                                 ' Speichern

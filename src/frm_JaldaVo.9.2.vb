@@ -16,7 +16,7 @@ Partial Public Class frm_JaldaVo
         ' The window is brought to the front first, so the copied pixels are its own and not those
         ' of windows covering it.
         cls_API.SetForegroundWindow(hwnd)
-        cls_API.ShowWindow(hwnd, cls_API.ShowWindowConst.SW_SHOW)
+        cls_API.ShowWindow(hwnd, cls_API.ShowWindowConstants.SW_SHOW)
 
         Dim windowRect As New cls_API.RECT
         cls_API.GetWindowRect(hwnd, windowRect)
@@ -44,7 +44,7 @@ Partial Public Class frm_JaldaVo
 
         ' CAPTUREBLT also copies layered windows lying over the area, not only ordinary window
         ' content.
-        cls_API.BitBlt(hDcDest, 0, 0, width, height, hDcSrc, point.x, point.y, cls_API.TernaryRasterOperations.SRCCOPY Or cls_API.TernaryRasterOperations.CAPTUREBLT)
+        cls_API.BitBlt(hDcDest, 0, 0, width, height, hDcSrc, point.x, point.y, cls_API.ROPConstants.SRCCOPY Or cls_API.ROPConstants.CAPTUREBLT)
 
         ' Each GetDC is paired with ReleaseDC, and GetHdc with ReleaseHdc before the Graphics is
         ' disposed.

@@ -23,6 +23,33 @@ Partial Public Class frm_Save
         End Try
     End Sub
 
+    ''' <summary>
+    '''  Konstruktor: Grafik, Startverzeichnis, Startdatei, Startformat, Favoriten und Listen für Mehrfachspeichern
+    ''' </summary>
+    Public Sub New(ByVal img As Image, ByVal startVerz As String, ByVal startDat As String, ByVal startFormat As String,
+                   ByVal saveAs As Boolean, ByVal arrFav As ArrayList, ByVal iconAnzeige As Boolean,
+                   ByVal arrMultiImg As List(Of Image), ByVal arrMultiID As List(Of String), ByVal arrMultiPath As List(Of String))
+        InitializeComponent()
+
+        _saveAs = saveAs
+        _img = img
+        _startVerz = startVerz : _startDat = startDat : _startFormat = startFormat
+        _arrFav = arrFav
+        _arrMultiImg = arrMultiImg : _arrMultiID = arrMultiID : _arrMultiPath = arrMultiPath
+        _iconAnzeige = iconAnzeige
+
+        vl = vbNewLine : vl2 = vl & vl : vtr = IO.Path.DirectorySeparatorChar
+
+        'Encoder
+        encJPG = frm_SpOpt.GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
+        encParamsJPG = New System.Drawing.Imaging.EncoderParameters(1)
+        encTIF = frm_SpOpt.GetEncoder(System.Drawing.Imaging.ImageFormat.Tiff)
+        encParamsTIF = New System.Drawing.Imaging.EncoderParameters(1)
+
+        'Aktualisierung bis zum Load zurückhalten
+        _Initialisierung = True
+    End Sub
+
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
 

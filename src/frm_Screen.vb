@@ -69,6 +69,23 @@ Public Class frm_Screen
         End Set
     End Property
 
+    Private Sub frm_Screen_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        'Fenstergröße der Info-Box aus Tag übernehmen ("1" oder "2", sonst 1)
+        If Me.Tag IsNot Nothing AndAlso (Me.Tag.ToString = "1" Or Me.Tag.ToString = "2") Then _fGr = CByte(Me.Tag)
+        'Formular mit dem Screenshot über die Bildschirme legen (Bitmap beginnt bei 0,0)
+        Me.StartPosition = FormStartPosition.Manual
+        Me.Bounds = New System.Drawing.Rectangle(0, 0, _bmp.Width, _bmp.Height)
+        Me.TopMost = True
+        pic_Scr.Image = _bmp
+        _wPic = _bmp.Width : _hPic = _bmp.Height
+        fensterGroesse(_fGr)
+        'Aktualisieren-Timer starten, beim Schließen anhalten
+        tm_Akt.Interval = _sett.AktualisierungsRate
+        AddHandler tm_Akt.Tick, AddressOf tm_Akt_Tick
+        AddHandler Me.FormClosed, Sub() tm_Akt.Stop()
+        tm_Akt.Start()
+    End Sub
+
     Private Sub fensterGroesse(ByVal ind As Byte)
         'Fenster-Größe
         Select Case ind

@@ -413,7 +413,7 @@ Public Class frm_SpOpt
 #End Region
 
 #Region "Encoder"
-  Private Function GetEncoder(format As ImageFormat) As ImageCodecInfo
+  Friend Shared Function GetEncoder(format As ImageFormat) As ImageCodecInfo
 
     Dim codecs() As ImageCodecInfo = ImageCodecInfo.GetImageDecoders()
     Dim ici As ImageCodecInfo
