@@ -2,7 +2,12 @@ Public Class frm_InfoText
 
     Private Sub Frm_InfoText_Load(sender As Object, e As EventArgs) Handles Me.Load
         'Fokus aktivieren:
-        Cls_API.SetForegroundWindow(Handle)
+        'user32 fehlt außerhalb von Windows: dann ohne Fokuswechsel weiter
+        Try
+            Cls_API.SetForegroundWindow(Handle)
+        Catch ex As EntryPointNotFoundException
+        Catch ex As DllNotFoundException
+        End Try
         ' Collapse the selection so the text does not open highlighted.
         txt_info.SelectionStart = 0
         txt_info.SelectionLength = 0
