@@ -1,0 +1,149 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.VisualBasic.ApplicationServices
+
+''' <summary>
+''' Führt die Formulare der Tests auf einem STA-Thread mit Nachrichtenschleife aus, so wie das
+''' Programm selbst, und beantwortet modale Dialoge der Reihe nach.
+''' </summary>
+Public Module Oberflaeche
+    Private _ctrl As Control
+    Private ReadOnly _antworten As New Queue(Of Func(Of Form, Boolean))
+    Private _timer As Windows.Forms.Timer
+
+    ''' <summary>Titel der Dialoge, die ohne erwartete Antwort erschienen und abgebrochen wurden.</summary>
+    Public ReadOnly Unerwartet As New List(Of String)
+
+    Private Sub Starten()
+        If _ctrl IsNot Nothing Then Return
+        Dim bereit As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                _ctrl = New Control()
+                                _ctrl.CreateControl()
+                                Dim h As IntPtr = _ctrl.Handle
+                                _timer = New Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler _timer.Tick, AddressOf Pruefen
+                                _timer.Start()
+                                bereit.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        bereit.WaitOne()
+    End Sub
+
+    ''' <summary>Führt die Aktion auf dem Oberflächen-Thread aus und gibt ihre Ausnahme weiter.</summary>
+    Public Sub Ausfuehren(aktion As Action)
+        Starten()
+        Dim fehler As Exception = Nothing
+        _ctrl.Invoke(Sub()
+                         Try
+                             aktion()
+                         Catch ex As Exception
+                             fehler = ex
+                         End Try
+                     End Sub)
+        If fehler IsNot Nothing Then Throw New Exception(fehler.ToString, fehler)
+    End Sub
+
+    Public Function Ausfuehren(Of T)(f As Func(Of T)) As T
+        Dim erg As T
+        Ausfuehren(Sub() erg = f())
+        Return erg
+    End Function
+
+    ''' <summary>Antworten für die nächsten modalen Dialoge, in dieser Reihenfolge.</summary>
+    Public Sub Antworten(ParamArray antwort() As Func(Of Form, Boolean))
+        SyncLock _antworten
+            For Each a In antwort
+                _antworten.Enqueue(a)
+            Next
+        End SyncLock
+    End Sub
+
+    Public ReadOnly Property OffeneAntworten As Integer
+        Get
+            SyncLock _antworten
+                Return _antworten.Count
+            End SyncLock
+        End Get
+    End Property
+
+    ''' <summary>Klickt im Dialog den Knopf mit diesem Text.</summary>
+    Public Function Knopf(text As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim b = Steuerelemente(f).OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = text)
+                   If b Is Nothing Then Return False
+                   If b.DialogResult <> DialogResult.None Then f.DialogResult = b.DialogResult Else b.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>Lässt den Test mit dem Dialog arbeiten; die Aktion schließt ihn selbst.</summary>
+    Public Function Mit(Of TForm As Form)(aktion As Action(Of TForm)) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If TypeOf f IsNot TForm Then Return False
+                   aktion(CType(f, TForm))
+                   Return True
+               End Function
+    End Function
+
+    Public Iterator Function Steuerelemente(c As Control) As IEnumerable(Of Control)
+        For Each k As Control In c.Controls
+            Yield k
+            For Each u In Steuerelemente(k)
+                Yield u
+            Next
+        Next
+    End Function
+
+    Private _inPruefen As Boolean
+    Private Sub Pruefen(sender As Object, e As EventArgs)
+        If _inPruefen Then Return
+        _inPruefen = True
+        Try
+            Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+            If f Is Nothing Then Return
+            Dim a As Func(Of Form, Boolean) = Nothing
+            SyncLock _antworten
+                If _antworten.Count > 0 Then a = _antworten.Peek
+            End SyncLock
+            If a Is Nothing Then
+                Unerwartet.Add(f.Text)
+                f.DialogResult = DialogResult.Cancel
+            ElseIf a(f) Then
+                SyncLock _antworten
+                    _antworten.Dequeue()
+                End SyncLock
+            End If
+        Finally
+            _inPruefen = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Startet das Hauptfenster wie das Programm: Standardinstanz, Einstellungsordner als
+    ''' Kommandozeilenargument.
+    ''' </summary>
+    Public Function ProgrammStarten(settOrdner As String, ParamArray weitere() As String) As Global.JaldaVo.Frm_JaldaVo
+        Return Ausfuehren(Function()
+                              Dim app = Global.JaldaVo.My.MyProject.Application
+                              Dim args As New List(Of String) From {settOrdner}
+                              args.AddRange(weitere)
+                              GetType(ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).
+                                  SetValue(app, New ReadOnlyCollection(Of String)(args))
+                              Global.JaldaVo.My.MyProject.Forms.Frm_JaldaVo = Nothing
+                              Dim frm = Global.JaldaVo.My.MyProject.Forms.Frm_JaldaVo
+                              frm.Show()
+                              Return frm
+                          End Function)
+    End Function
+
+    Public Function NeuerOrdner() As String
+        Dim d As String = Path.Combine(Path.GetTempPath(), "jaldavo_test_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+End Module
