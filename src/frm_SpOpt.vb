@@ -230,14 +230,21 @@ Public Class frm_SpOpt
       Case 0 'Standard
         pic_ori.Image.Save(stream, ImageFormat.Gif)
       Case 1 ' Quantisierung
-        Dim quantizer As BetterImageProcessorQuantization.Quantizer = New BetterImageProcessorQuantization.OctreeQuantizer(255, 8)
-        Dim quantized As Bitmap = quantizer.Quantize(bm)
+        Dim quantized As Bitmap = Quantisieren(bm)
         quantized.Save(stream, ImageFormat.Gif)
     End Select
     pic_VorGIF.Image = Image.FromStream(stream)
     Dim fsz As Single = stream.Length / 1024
     lbl_gifDatGrWert.Text = fsz.ToString("F2")
   End Sub 'GifParams_Changed
+
+  ''' <summary>
+  ''' GIF-Quantisierung (Octree, 255 Farben, 8 Bit); auch vom Speichern-Dialog genutzt.
+  ''' </summary>
+  Friend Shared Function Quantisieren(ByVal bm As Bitmap) As Bitmap
+    Dim quantizer As BetterImageProcessorQuantization.Quantizer = New BetterImageProcessorQuantization.OctreeQuantizer(255, 8)
+    Return quantizer.Quantize(bm)
+  End Function
 
   Private Sub Bmp_png_gif_Ini()
     Dim fsz As Single = 0

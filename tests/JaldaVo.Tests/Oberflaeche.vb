@@ -147,3 +147,19 @@ Public Module Oberflaeche
         Return d
     End Function
 End Module
+
+Public Module Testdaten
+    ''' <summary>Legt eine farbige PNG-Datei an, die das Programm öffnen kann.</summary>
+    Public Function BildDatei(ordner As String, breite As Integer, hoehe As Integer, Optional name As String = "bild.png") As String
+        Dim pfad As String = Path.Combine(ordner, name)
+        Using bmp As New Bitmap(breite, hoehe)
+            For x As Integer = 0 To breite - 1
+                For y As Integer = 0 To hoehe - 1
+                    bmp.SetPixel(x, y, Color.FromArgb(255, (x * 7) Mod 256, (y * 5) Mod 256, ((x + y) * 3) Mod 256))
+                Next
+            Next
+            bmp.Save(pfad, Imaging.ImageFormat.Png)
+        End Using
+        Return pfad
+    End Function
+End Module

@@ -1,0 +1,54 @@
+Imports JaldaVo
+
+''' <summary>Job 22-24: Speichern-Dialog frm_Save mit Favoriten, Vergleich und Reihenfolge.</summary>
+<Collection("Oberflaeche")>
+Public Class SpeichernTests
+
+    Private Function Starten(ordner As String, ParamArray bilder() As String) As Frm_JaldaVo
+        Unerwartet.Clear()
+        Antworten(Knopf("Ja"))
+        Return ProgrammStarten(ordner, bilder)
+    End Function
+
+    ''' <summary>Speichert über Speichern unter im Format des Registers idx; gibt den Dateipfad zurück.</summary>
+    Private Function SpeichernUnter(frm As Frm_JaldaVo, ziel As String, name As String, idx As Integer, Optional einstellen As Action(Of frm_Save) = Nothing) As String
+        Dim pfad As String = Nothing
+        Antworten(Mit(Of frm_Save)(Sub(f)
+                                       f.tb_cboVerz.Text = ziel
+                                       f.tb_btnVerzWechsel.PerformClick()
+                                       f.tab_Opt.SelectedIndex = idx
+                                       If einstellen IsNot Nothing Then einstellen(f)
+                                       f.cbo_datName.Text = name
+                                       f.btn_Speichern.PerformClick()
+                                       pfad = CStr(f.cbo_datName.Tag)
+                                   End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
+        Return pfad
+    End Function
+
+    <Fact>
+    Public Sub Speichern_unter_in_allen_Formaten_gibt_lesbare_Dateien_gleicher_Groesse()
+        Dim ordner As String = NeuerOrdner()
+        Dim ziel As String = NeuerOrdner()
+        Dim frm = Starten(ordner, BildDatei(ziel, 40, 30))
+        Dim dateien As New List(Of String) From {
+            SpeichernUnter(frm, ziel, "a", 0),
+            SpeichernUnter(frm, ziel, "b", 1),
+            SpeichernUnter(frm, ziel, "c", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 0),
+            SpeichernUnter(frm, ziel, "d", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 1),
+            SpeichernUnter(frm, ziel, "e", 3, Sub(f) f.nup_jpgQuali.Value = 10),
+            SpeichernUnter(frm, ziel, "f", 3, Sub(f) f.nup_jpgQuali.Value = 95),
+            SpeichernUnter(frm, ziel, "g", 4, Sub(f) f.cbo_tifCompr.SelectedIndex = 0),
+            SpeichernUnter(frm, ziel, "h", 4, Sub(f) f.cbo_tifCompr.SelectedIndex = 1)}
+        Assert.Equal({"a.bmp", "b.png", "c.gif", "d.gif", "e.jpg", "f.jpg", "g.tif", "h.tif"}, dateien.Select(Function(d) Path.GetFileName(d)))
+        For Each d In dateien
+            Using img = Image.FromFile(d)
+                Assert.Equal(New Size(40, 30), img.Size)
+            End Using
+        Next
+        Assert.True(New FileInfo(dateien(4)).Length < New FileInfo(dateien(5)).Length)
+        Assert.Equal("Dateipfad: " & dateien(7), Ausfuehren(Function() frm.tab_scr.SelectedTab.ToolTipText))
+        Ausfuehren(Sub() frm.Close())
+        Assert.Empty(Unerwartet)
+    End Sub
+End Class
