@@ -9,7 +9,8 @@ Imports Microsoft.VisualBasic.ApplicationServices
 ''' </summary>
 Public Module Oberflaeche
     Private _ctrl As Control
-    Private ReadOnly _antworten As New Queue(Of Func(Of Form, Boolean))
+    Private ReadOnly _antworten As New List(Of Func(Of Form, Boolean))
+    Private ReadOnly _inArbeit As New HashSet(Of Form)
     Private _timer As Windows.Forms.Timer
 
     ''' <summary>Titel der Dialoge, die ohne erwartete Antwort erschienen und abgebrochen wurden.</summary>
@@ -38,13 +39,14 @@ Public Module Oberflaeche
     Public Sub Ausfuehren(aktion As Action)
         Starten()
         Dim fehler As Exception = Nothing
-        _ctrl.Invoke(Sub()
-                         Try
-                             aktion()
-                         Catch ex As Exception
-                             fehler = ex
-                         End Try
-                     End Sub)
+        Dim ar = _ctrl.BeginInvoke(Sub()
+                                       Try
+                                           aktion()
+                                       Catch ex As Exception
+                                           fehler = ex
+                                       End Try
+                                   End Sub)
+        If Not ar.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("Oberfläche antwortet nicht; offene Dialoge: " & String.Join(", ", Unerwartet))
         If fehler IsNot Nothing Then Throw New Exception(fehler.ToString, fehler)
     End Sub
 
@@ -58,7 +60,7 @@ Public Module Oberflaeche
     Public Sub Antworten(ParamArray antwort() As Func(Of Form, Boolean))
         SyncLock _antworten
             For Each a In antwort
-                _antworten.Enqueue(a)
+                _antworten.Add(a)
             Next
         End SyncLock
     End Sub
@@ -81,6 +83,11 @@ Public Module Oberflaeche
                End Function
     End Function
 
+    ''' <summary>Lässt einen Dialog dieses Typs sich selbst schließen.</summary>
+    Public Function Abwarten(Of TForm As Form)() As Func(Of Form, Boolean)
+        Return Function(f) TypeOf f Is TForm
+    End Function
+
     ''' <summary>Lässt den Test mit dem Dialog arbeiten; die Aktion schließt ihn selbst.</summary>
     Public Function Mit(Of TForm As Form)(aktion As Action(Of TForm)) As Func(Of Form, Boolean)
         Return Function(f)
@@ -99,27 +106,35 @@ Public Module Oberflaeche
         Next
     End Function
 
-    Private _inPruefen As Boolean
     Private Sub Pruefen(sender As Object, e As EventArgs)
-        If _inPruefen Then Return
-        _inPruefen = True
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+        If f Is Nothing OrElse _inArbeit.Contains(f) Then Return
+        Dim a As Func(Of Form, Boolean) = Nothing
+        SyncLock _antworten
+            If _antworten.Count > 0 Then a = _antworten(0) : _antworten.RemoveAt(0)
+        End SyncLock
+        If a Is Nothing Then
+            Unerwartet.Add(f.Text)
+            f.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        'Jeder Dialog wird einmal beantwortet. Die Antwort läuft nach dem Tick (Mono ruft den
+        'Timer nicht erneut auf, solange ein Tick läuft), damit sie selbst Dialoge öffnen darf.
+        _inArbeit.Add(f)
+        _ctrl.BeginInvoke(Sub() Beantworten(f, a))
+    End Sub
+
+    Private Sub Beantworten(f As Form, a As Func(Of Form, Boolean))
         Try
-            Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
-            If f Is Nothing Then Return
-            Dim a As Func(Of Form, Boolean) = Nothing
-            SyncLock _antworten
-                If _antworten.Count > 0 Then a = _antworten.Peek
-            End SyncLock
-            If a Is Nothing Then
-                Unerwartet.Add(f.Text)
-                f.DialogResult = DialogResult.Cancel
-            ElseIf a(f) Then
+            If Not a(f) Then
+                _inArbeit.Remove(f)
                 SyncLock _antworten
-                    _antworten.Dequeue()
+                    _antworten.Insert(0, a)
                 End SyncLock
             End If
-        Finally
-            _inPruefen = False
+        Catch ex As Exception
+            Unerwartet.Add("Fehler in Antwort auf '" & f.Text & "': " & ex.Message)
+            f.DialogResult = DialogResult.Cancel
         End Try
     End Sub
 
@@ -140,6 +155,22 @@ Public Module Oberflaeche
                               Return frm
                           End Function)
     End Function
+
+    ''' <summary>
+    ''' Beendet das Programm über Datei > Beenden; die Frage nach ungespeicherten Grafiken wird mit
+    ''' OK beantwortet. Übrige Antworten verfallen.
+    ''' </summary>
+    Public Sub Beenden(frm As Global.JaldaVo.Frm_JaldaVo)
+        SyncLock _antworten
+            _antworten.Clear()
+        End SyncLock
+        If frm Is Nothing OrElse frm.IsDisposed Then Return
+        Antworten(Knopf("OK"))
+        Ausfuehren(Sub() frm.mnu_DatBeenden.PerformClick())
+        SyncLock _antworten
+            _antworten.Clear()
+        End SyncLock
+    End Sub
 
     Public Function NeuerOrdner() As String
         Dim d As String = Path.Combine(Path.GetTempPath(), "jaldavo_test_" & Guid.NewGuid.ToString("N"))

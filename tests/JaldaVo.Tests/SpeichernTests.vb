@@ -48,7 +48,52 @@ Public Class SpeichernTests
         Next
         Assert.True(New FileInfo(dateien(4)).Length < New FileInfo(dateien(5)).Length)
         Assert.Equal("Dateipfad: " & dateien(7), Ausfuehren(Function() frm.tab_scr.SelectedTab.ToolTipText))
-        Ausfuehren(Sub() frm.Close())
+        Beenden(frm)
         Assert.Empty(Unerwartet)
+    End Sub
+End Class
+
+<Collection("Oberflaeche")>
+Public Class MehrfachSpeichernTests
+
+    <Fact>
+    Public Sub Alle_speichern_schreibt_zwei_Dateien_nach_Vorlage_in_der_festgelegten_Reihenfolge()
+        Dim ordner As String = NeuerOrdner()
+        Dim ziel As String = NeuerOrdner()
+        Unerwartet.Clear()
+        Antworten(Knopf("Ja"))
+        Dim frm = ProgrammStarten(ordner, BildDatei(ziel, 40, 30))
+        'zweites Register mit einem Screenshot ohne Countdown
+        Antworten(Abwarten(Of frm_CountDown)())
+        Ausfuehren(Sub()
+                       frm.mnu_DatNeuReg.PerformClick()
+                       frm.chk_CountDown.Checked = False
+                       frm.btn_copyscreen.PerformClick()
+                   End Sub)
+        Dim dateien As List(Of String) = Nothing
+        Antworten(Mit(Of frm_Save)(Sub(f)
+                                       f.tb_cboVerz.Text = ziel
+                                       f.tb_btnVerzWechsel.PerformClick()
+                                       f.tab_Opt.SelectedIndex = 1
+                                       'Reihenfolge: die zweite Grafik nach oben
+                                       Antworten(Mit(Of frm_MultiPreview)(Sub(m)
+                                                                               m.lst_Multi.SelectedIndex = 1
+                                                                               m.btn_Auf.PerformClick()
+                                                                               m.btn_OK.PerformClick()
+                                                                           End Sub))
+                                       f.tab_Multi.SelectedTab = f.tab_MOrder
+                                       f.btn_MultiOrder.PerformClick()
+                                       f.cbo_datName.Text = "bild_{#}"
+                                       f.btn_Speichern.PerformClick()
+                                   End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichAlle.PerformClick())
+        Dim erste = Path.Combine(ziel, "bild_1.png"), zweite = Path.Combine(ziel, "bild_2.png")
+        Assert.Empty(Unerwartet)
+        Using a = Image.FromFile(erste), b = Image.FromFile(zweite)
+            Assert.Equal(Screen.PrimaryScreen.Bounds.Size, a.Size)
+            Assert.Equal(New Size(40, 30), b.Size)
+        End Using
+        Assert.Equal({"Dateipfad: " & zweite, "Dateipfad: " & erste}, Ausfuehren(Function() {frm.tab_scr.TabPages(0).ToolTipText, frm.tab_scr.TabPages(1).ToolTipText}))
+        Beenden(frm)
     End Sub
 End Class

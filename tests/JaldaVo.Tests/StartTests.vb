@@ -17,7 +17,7 @@ Public Class StartTests
 
         frm = ProgrammStarten(ordner)
         Assert.False(Ausfuehren(Function() frm.chk_CountDown.Checked))
-        Ausfuehren(Sub() frm.Close())
+        Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
 End Class
