@@ -83,6 +83,15 @@ Public Module Oberflaeche
                End Function
     End Function
 
+    ''' <summary>Schließt den Dialog mit diesem Ergebnis (auch MessageBox); merkt sich seinen Titel.</summary>
+    Public Function Ergebnis(wert As DialogResult, Optional titel As List(Of String) = Nothing) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If titel IsNot Nothing Then titel.Add(f.Text)
+                   f.DialogResult = wert
+                   Return True
+               End Function
+    End Function
+
     ''' <summary>Lässt einen Dialog dieses Typs sich selbst schließen.</summary>
     Public Function Abwarten(Of TForm As Form)() As Func(Of Form, Boolean)
         Return Function(f) TypeOf f Is TForm

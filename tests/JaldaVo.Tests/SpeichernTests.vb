@@ -51,6 +51,42 @@ Public Class SpeichernTests
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
+
+    <Fact>
+    Public Sub Leerer_Name_sperrt_Speichern_vorhandene_Datei_nur_nach_Rueckfrage_und_Vergleich_oeffnet()
+        Dim ordner As String = NeuerOrdner()
+        Dim ziel As String = NeuerOrdner()
+        Dim frm = Starten(ordner, BildDatei(ziel, 40, 30))
+        Dim vorher As Byte() = File.ReadAllBytes(Path.Combine(ziel, "bild.png"))
+        Dim gesperrt As Boolean, offen As Boolean, vglGroesse As String = Nothing
+        Dim titel As New List(Of String)
+        Antworten(Mit(Of frm_Save)(Sub(f)
+                                       f.tb_cboVerz.Text = ziel
+                                       f.tb_btnVerzWechsel.PerformClick()
+                                       f.tab_Opt.SelectedIndex = 1
+                                       f.cbo_datName.Text = "  "
+                                       gesperrt = Not f.btn_Speichern.Enabled
+                                       f.cbo_datName.Text = "bild"
+                                       Antworten(Ergebnis(DialogResult.No, titel))
+                                       f.btn_Speichern.PerformClick()
+                                       offen = f.DialogResult = DialogResult.None
+                                       f.tab_Opt.SelectedTab = f.tab_Vgl
+                                       Antworten(Mit(Of frm_SpOpt)(Sub(v)
+                                                                       vglGroesse = v.lbl_pngDatGrWert.Text
+                                                                       v.Close()
+                                                                   End Sub))
+                                       f.btn_Vgl.PerformClick()
+                                       f.btn_Abbrechen.PerformClick()
+                                   End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
+        Beenden(frm)
+        Assert.True(gesperrt)
+        Assert.Equal({"Datei überschreiben?"}, titel)
+        Assert.True(offen)
+        Assert.Equal(vorher, File.ReadAllBytes(Path.Combine(ziel, "bild.png")))
+        Assert.NotEqual("-", vglGroesse)
+        Assert.Empty(Unerwartet)
+    End Sub
 End Class
 
 <Collection("Oberflaeche")>
@@ -95,5 +131,53 @@ Public Class MehrfachSpeichernTests
         End Using
         Assert.Equal({"Dateipfad: " & zweite, "Dateipfad: " & erste}, Ausfuehren(Function() {frm.tab_scr.TabPages(0).ToolTipText, frm.tab_scr.TabPages(1).ToolTipText}))
         Beenden(frm)
+    End Sub
+End Class
+
+<Collection("Oberflaeche")>
+Public Class FavoritenTests
+
+    Private Shared Function FavVerwalten(ziel As String, aktion As Action(Of frm_Fav)) As Func(Of Form, Boolean)
+        Return Mit(Of frm_Save)(Sub(f)
+                                    f.tb_cboVerz.Text = ziel
+                                    f.tb_btnVerzWechsel.PerformClick()
+                                    Antworten(Mit(Of frm_Fav)(aktion))
+                                    f.tb_FavVerw.PerformClick()
+                                    'Favorit im Menü tb_Fav, dem Verzeichnisknopf 1 zugeordnet
+                                    Dim eintrag = f.tb_Fav.DropDownItems.OfType(Of ToolStripMenuItem).Last
+                                    Assert.Equal(ziel, eintrag.Tag)
+                                    Assert.True(f.tb_Verz1.Enabled)
+                                    f.btn_Abbrechen.PerformClick()
+                                End Sub)
+    End Function
+
+    <Fact>
+    Public Sub Favorit_aus_tb_FavVerw_steht_im_Menue_und_nach_Neustart()
+        Dim ordner As String = NeuerOrdner()
+        Dim ziel As String = NeuerOrdner()
+        Unerwartet.Clear()
+        Antworten(Knopf("Ja"))
+        Dim bild As String = BildDatei(ziel, 20, 20)
+        Dim frm = ProgrammStarten(ordner, bild)
+        Antworten(FavVerwalten(ziel, Sub(fav)
+                                         fav.btn_hinzufuegen.PerformClick()
+                                         fav.opt_Verz1.Checked = True
+                                         fav.btn_OK.PerformClick()
+                                     End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+        Assert.Contains("<Favorit>Verz.1|" & Path.GetFileName(ziel) & "|" & ziel & "</Favorit>", File.ReadAllText(Path.Combine(ordner, "JaldaVoSettings.xml")))
+
+        frm = ProgrammStarten(ordner, bild)
+        Dim liste As List(Of String) = Nothing
+        Antworten(Mit(Of frm_Save)(Sub(f)
+                                       liste = f.tb_Fav.DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(m) CStr(m.Tag)).ToList
+                                       f.btn_Abbrechen.PerformClick()
+                                   End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
+        Beenden(frm)
+        Assert.Contains(ziel, liste)
+        Assert.Empty(Unerwartet)
     End Sub
 End Class
