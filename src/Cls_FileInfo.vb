@@ -26,7 +26,14 @@ Public Class Cls_FileInfo
 
     LastChanged = dInfo.LastWriteTime
     Dim sfi As New Cls_API.SHFILEINFO()
-    Cls_API.SHGetFileInfo(path, 0, sfi, Len(sfi), Cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or Cls_API.SHGetFileInfoConstants.SHGFI_ICON Or Cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
+    ' shell32 fehlt außerhalb von Windows: dann ohne Symbol (SmallIcon bleibt Nothing)
+    Try
+      Cls_API.SHGetFileInfo(path, 0, sfi, Len(sfi), Cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or Cls_API.SHGetFileInfoConstants.SHGFI_ICON Or Cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
+    Catch ex As DllNotFoundException
+      Return
+    Catch ex As EntryPointNotFoundException
+      Return
+    End Try
     Dim icon As New System.IntPtr(sfi.hIcon)
     SmallIcon = Bitmap.FromHicon(icon)
     ' The icon from SHGetFileInfo belongs to the caller, and the handle must stay valid until
@@ -40,7 +47,7 @@ Public Class Cls_FileInfo
   Protected Overridable Sub Dispose(disposing As Boolean)
     If Not Me.disposedValue Then
       ' The disposedValue guard makes repeated Dispose calls harmless.
-      SmallIcon.Dispose()
+      If SmallIcon IsNot Nothing Then SmallIcon.Dispose()
     End If
     Me.disposedValue = True
   End Sub

@@ -300,13 +300,12 @@ Partial Public Class frm_Save
             item.Tag = datei
             If _iconAnzeige Then
                 'Symbol über shell32 (nur unter Windows vorhanden)
-                Try
-                    Using cfi As New Cls_FileInfo(datei)
+                Using cfi As New Cls_FileInfo(datei)
+                    If cfi.SmallIcon IsNot Nothing Then
                         imgDatSmall.Images.Add(datei, New Bitmap(cfi.SmallIcon))
-                    End Using
-                    item.ImageKey = datei
-                Catch ex As Exception
-                End Try
+                        item.ImageKey = datei
+                    End If
+                End Using
             End If
         Next
         lv_Dat.EndUpdate()
