@@ -251,7 +251,7 @@ Partial Public Class Frm_JaldaVo
         tab_scr.SelectedIndex = tab_scr.TabCount - 1
     End Sub
 
-    Private Sub Cnm_DelReg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnu_DatLoeschReg.Click, cnm_DelReg.Click
+    Private Sub Cnm_DelReg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cnm_DelReg.Click
 
         Dim regNr As Int32 = 0          'Nummer des aktuellen Registers
         Dim regPic As TabPage           'Verweis auf Register

@@ -548,7 +548,7 @@ Partial Public Class Frm_JaldaVo
         End If
     End Sub
 
-    Private Sub Tb_ScrTbRiss_Einst_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tb_ScrTbRiss_Einst.Click
+    Private Sub Tb_ScrTbRiss_Einst_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tb_ScrTbRiss_Einst.Click, mnu_ScrBereichLinieEinst.Click
         Dim frm_Risszeichen As New frm_risslinie
         ' The Tag holds the menu text with "&", while the dialog list holds it without. An
         ' unmatched Tag leaves the list selection as the dialog set it.

@@ -233,14 +233,18 @@ Public Class frm_Screen
                 intY = mPFK.Y - intH \ 2     'Höhe
 
                 'Bilder:
-                Dim hWnd As System.IntPtr = cls_API.GetDesktopWindow()
-                Dim hDC As System.IntPtr = cls_API.GetDC(hWnd)
                 Dim bmp As New Bitmap(intBreiteRn, intHoeheRn)        'Größe festlegen
                 Dim gmp As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
                 Dim hdcBmp As IntPtr = gmp.GetHdc()
-                'Inhalt kopieren:
-                cls_API.BitBlt(hdcBmp, 0, 0, intBreiteRn, intHoeheRn, hDC, intX, intY, 13369376)
-                cls_API.ReleaseDC(hWnd, hDC)
+                'Inhalt kopieren (user32/gdi32 fehlen außerhalb von Windows: Zoom-Bild bleibt leer):
+                Try
+                    Dim hWnd As System.IntPtr = cls_API.GetDesktopWindow()
+                    Dim hDC As System.IntPtr = cls_API.GetDC(hWnd)
+                    cls_API.BitBlt(hdcBmp, 0, 0, intBreiteRn, intHoeheRn, hDC, intX, intY, 13369376)
+                    cls_API.ReleaseDC(hWnd, hDC)
+                Catch ex As DllNotFoundException
+                Catch ex As EntryPointNotFoundException
+                End Try
                 ' The HDC has to be given back before bmp is drawn below, because GDI+ calls
                 ' on gmp fail while it is held.
                 gmp.ReleaseHdc(hdcBmp)
