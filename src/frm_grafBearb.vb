@@ -942,6 +942,9 @@ Public Class frm_grafBearb
 
         Dim hres As Single = img.HorizontalResolution
         Dim vres As Single = img.VerticalResolution
+        ' Unter Mono hat eine neue Bitmap die Auflösung 0; Windows gibt ihr die des Bildschirms (96)
+        If hres = 0 Then hres = 96
+        If vres = 0 Then vres = 96
 
         ' The unit index at the time of reading. Before Load selects a unit, this is -1.
         sngDat(0) = Me.cbo_grEinh.SelectedIndex

@@ -14,8 +14,9 @@ Public Class frm_infoProg
         Me.MaximizeBox = False : Me.MinimizeBox = False
         Me.ClientSize = New Size(420, 160)
         Me.AcceptButton = btn_OK
-        txt_Info.Text = Application.ProductName & vbNewLine &
-                        "Version " & Application.ProductVersion & vbNewLine & vbNewLine &
+        Dim prg As Reflection.AssemblyName = Reflection.Assembly.GetExecutingAssembly.GetName
+        txt_Info.Text = prg.Name & vbNewLine &
+                        "Version " & prg.Version.ToString & vbNewLine & vbNewLine &
                         "Programmpfad: " & prgPfad & vbNewLine &
                         "Einstellungen: " & settPfad
         Me.Controls.Add(txt_Info)

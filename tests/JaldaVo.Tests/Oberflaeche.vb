@@ -123,8 +123,10 @@ Public Module Oberflaeche
             If _antworten.Count > 0 Then a = _antworten(0) : _antworten.RemoveAt(0)
         End SyncLock
         If a Is Nothing Then
+            'unerwarteter Dialog: abbrechen, oder mit OK schließen, wenn er kein Abbrechen kennt
             Unerwartet.Add(f.Text)
-            f.DialogResult = DialogResult.Cancel
+            Dim abbrechen As Boolean = f.CancelButton IsNot Nothing OrElse Steuerelemente(f).OfType(Of Button).Any(Function(b) b.DialogResult = DialogResult.Cancel)
+            f.DialogResult = If(abbrechen, DialogResult.Cancel, DialogResult.OK)
             Return
         End If
         'Jeder Dialog wird einmal beantwortet. Die Antwort läuft nach dem Tick (Mono ruft den
@@ -152,6 +154,16 @@ Public Module Oberflaeche
     ''' Kommandozeilenargument.
     ''' </summary>
     Public Function ProgrammStarten(settOrdner As String, ParamArray weitere() As String) As Global.JaldaVo.Frm_JaldaVo
+        'ein Hauptfenster, das ein fehlgeschlagener Test offen ließ, zuerst beenden
+        Dim offen = Ausfuehren(Function() Application.OpenForms.OfType(Of Global.JaldaVo.Frm_JaldaVo).FirstOrDefault)
+        If offen IsNot Nothing Then
+            Dim wartend As List(Of Func(Of Form, Boolean))
+            SyncLock _antworten
+                wartend = _antworten.ToList
+            End SyncLock
+            Beenden(offen)
+            Antworten(wartend.ToArray)
+        End If
         Return Ausfuehren(Function()
                               Dim app = Global.JaldaVo.My.MyProject.Application
                               Dim args As New List(Of String) From {settOrdner}
@@ -163,6 +175,23 @@ Public Module Oberflaeche
                               frm.Show()
                               Return frm
                           End Function)
+    End Function
+
+    ''' <summary>Erster Start in einem neuen Ordner (Standardeinstellungen), optional mit einer Grafik.</summary>
+    Public Function ErsterStart(ParamArray bilder() As String) As Global.JaldaVo.Frm_JaldaVo
+        Unerwartet.Clear()
+        Antworten(Knopf("Ja"))
+        Return ProgrammStarten(NeuerOrdner(), bilder)
+    End Function
+
+    ''' <summary>Die Grafik im aktuellen Register.</summary>
+    Public Function AktuelleGrafik(frm As Global.JaldaVo.Frm_JaldaVo) As Image
+        Return Ausfuehren(Function() CType(frm.tab_scr.SelectedTab.Controls(0).Controls(0), PictureBox).Image)
+    End Function
+
+    ''' <summary>Offenes, nicht modales Formular dieses Typs (oder Nothing).</summary>
+    Public Function OffenesFormular(Of TForm As Form)() As TForm
+        Return Ausfuehren(Function() Application.OpenForms.OfType(Of TForm).LastOrDefault)
     End Function
 
     ''' <summary>
