@@ -187,4 +187,28 @@ Public Class JobTests
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
+
+    <Fact>
+    Public Sub Job25_Drucken_Seitenansicht_Seite_einrichten()
+        'Drucker: CUPS mit cups-pdf (.ci/run), die PDF-Dateien landen in ~/PDF
+        Dim pdfOrdner As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim zaehlen As Func(Of Integer) = Function() If(Directory.Exists(pdfOrdner), Directory.GetFiles(pdfOrdner, "*.pdf").Length, 0)
+        Dim vorher As Integer = zaehlen()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Dim titel As New List(Of String)
+        Antworten(Knopf("OK"), Ergebnis(DialogResult.Cancel, titel), Ergebnis(DialogResult.OK, titel))
+        Ausfuehren(Sub()
+                       frm.mnu_DatDruck.PerformClick()
+                       frm.mnu_DatSeiteVorsch.PerformClick()
+                       frm.mnu_DatSeiteEinr.PerformClick()
+                   End Sub)
+        Beenden(frm)
+        Assert.Equal(2, titel.Count)
+        Assert.Empty(Unerwartet)
+        For i As Integer = 1 To 100
+            If zaehlen() > vorher Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.True(zaehlen() > vorher)
+    End Sub
 End Class
