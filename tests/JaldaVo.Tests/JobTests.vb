@@ -211,4 +211,157 @@ Public Class JobTests
         Next
         Assert.True(zaehlen() > vorher)
     End Sub
+
+    ''' <summary>Auswahlrahmen bei 100 % von (x1, y1) nach (x2, y2) aufziehen.</summary>
+    Private Shared Sub RahmenAufziehen(frm As Frm_JaldaVo, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+        Dim pic = Flaeche(frm)
+        Ausfuehren(Sub()
+                       frm.mnu_ScrZ0100.PerformClick()
+                       frm.tb_ScrRbRhm.Checked = True
+                       frm.tb_ScrRbRhm.PerformClick()
+                       If Not frm.tb_ScrRbRhm.Checked Then frm.tb_ScrRbRhm.PerformClick()
+                       Maus(pic, "Down", x1, y1)
+                       Maus(pic, "Move", x2, y2)
+                       Maus(pic, "Down", x2, y2)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job10_Auswahlrahmen_Zuschneiden_neues_Register_Band_ausschneiden()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        RahmenAufziehen(frm, 5, 5, 25, 20)
+        Ausfuehren(Sub() frm.tb_ScrRbTab.PerformClick())
+        Dim neu As Size = AktuelleGrafik(frm).Size
+        Dim anzahl As Integer = Ausfuehren(Function() frm.tab_scr.TabCount)
+        Ausfuehren(Sub() frm.tab_scr.SelectedIndex = 0)
+        RahmenAufziehen(frm, 5, 5, 25, 20)
+        Ausfuehren(Sub() frm.tb_ScrRbAusschn.PerformClick())
+        Dim zugeschnitten As Size = AktuelleGrafik(frm).Size
+        Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
+        RahmenAufziehen(frm, 10, 5, 20, 20)
+        Ausfuehren(Sub() frm.tb_ScrRbVert.PerformClick())
+        Dim ohneBand As Size = AktuelleGrafik(frm).Size
+        Beenden(frm)
+        Assert.Equal(3, anzahl)
+        Assert.Equal(New Size(20, 15), neu)
+        Assert.Equal(New Size(20, 15), zugeschnitten)
+        Assert.Equal(30, ohneBand.Height)
+        Assert.InRange(ohneBand.Width, 25, 35)
+        Assert.Empty(Unerwartet)
+    End Sub
+    <Fact>
+    Public Sub Job11_Risslinie_Einstellungen_ueber_Menue()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Antworten(Mit(Of frm_risslinie)(Sub(d)
+                                            d.lst_RissAuswahl.SelectedItem = "Gezackte Linie"
+                                            d.btn_OK.PerformClick()
+                                        End Sub))
+        Ausfuehren(Sub() frm.mnu_ScrBereichLinieEinst.PerformClick())
+        Assert.Equal("Ge&zackte Linie", Ausfuehren(Function() CStr(frm.tb_ScrRbRiss.Tag)))
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job12_Magnet_Ecke_zieht_den_Rahmen_in_die_Ecke()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Ausfuehren(Sub()
+                       frm.mnu_ScrZ0100.PerformClick()
+                       frm.tb_ScrRbRhm.Checked = True
+                       frm.tb_ScrRbRhm.PerformClick()
+                       If Not frm.tb_ScrRbRhm.Checked Then frm.tb_ScrRbRhm.PerformClick()
+                       Taste(frm, "E"c)
+                   End Sub)
+        Dim pic = Flaeche(frm)
+        Ausfuehren(Sub()
+                       Maus(pic, "Down", 2, 2)
+                       Maus(pic, "Move", 20, 15)
+                       Maus(pic, "Down", 20, 15)
+                       frm.tb_ScrRbTab.PerformClick()
+                   End Sub)
+        'ohne Magnet wäre der Ausschnitt 18 x 13; der Magnet setzt den Rahmen samt Linie vor die Ecke
+        Assert.Equal(New Size(21, 16), AktuelleGrafik(frm).Size)
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job17_18_Gitter_Symbolleisten()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Ausfuehren(Sub()
+                       frm.tb_AnsGitter.Checked = True
+                       frm.tb_AnsGitter.PerformClick()
+                       If Not frm.tb_AnsGitter.Checked Then frm.tb_AnsGitter.PerformClick()
+                       frm.mnu_AnsSymbStd.Checked = False
+                       frm.mnu_AnsAkt.PerformClick()
+                   End Sub)
+        Assert.True(Ausfuehren(Function() frm.mnu_AnsGitter.Checked))
+        Assert.False(Ausfuehren(Function() frm.ts_Std.Visible))
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job21_Grafik_per_Drag_and_Drop_oeffnen()
+        Dim frm = ErsterStart()
+        Dim bild As String = BildDatei(NeuerOrdner(), 40, 30)
+        Dim m = GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {bild}), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
+        Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
+        'mehr als eine Datei: Hinweis, nichts geöffnet
+        Dim titel As New List(Of String)
+        Antworten(Ergebnis(DialogResult.OK, titel))
+        Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {bild, bild}), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
+        Assert.Equal({"Info"}, titel)
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job26_Ausschneiden_Kopieren_Einfuegen()
+        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Ausfuehren(Sub() frm.mnu_BearbKopie.PerformClick())
+        Assert.Empty(Unerwartet)
+        'Ausschneiden leert das Register, Rückgängig holt die Grafik zurück
+        Ausfuehren(Sub() frm.mnu_BearbAusschn.PerformClick())
+        Assert.Null(AktuelleGrafik(frm))
+        Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
+        Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
+        'Monos Zwischenablage gibt Bilder nicht zurück: Einfügen meldet das Problem selbst
+        Dim titel As New List(Of String)
+        Antworten(Ergebnis(DialogResult.No, titel), Ergebnis(DialogResult.OK, titel))
+        Ausfuehren(Sub() frm.mnu_BearbEinf.PerformClick())
+        Assert.Equal("Grafik überschreiben?", titel(0))
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job27_Externes_Programm_erhaelt_die_Grafik()
+        Dim ordner As String = NeuerOrdner()
+        Dim ausgabe As String = Path.Combine(ordner, "argument.txt")
+        Dim skript As String = Path.Combine(ordner, "extern.sh")
+        File.WriteAllText(skript, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & ausgabe & "'" & vbLf)
+        Process.Start("chmod", "+x " & skript).WaitForExit()
+        Dim frm = ErsterStart(BildDatei(ordner, 40, 30))
+        Antworten(Mit(Of Frm_Opt)(Sub(o)
+                                      o.txt_ProgExtPfad1.Text = skript
+                                      o.txt_ProgExtBez1.Text = "Extern"
+                                      o.txt_ProgExtParam1.Text = "#DATEI#"
+                                      o.btn_OK.PerformClick()
+                                  End Sub))
+        Ausfuehren(Sub() frm.mnu_ExOptionen.PerformClick())
+        Ausfuehren(Sub() frm.tb_ExtProg1.PerformClick())
+        For i As Integer = 1 To 50
+            If File.Exists(ausgabe) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim uebergabe As String = File.ReadAllText(ausgabe).Trim
+        Assert.EndsWith("JaldaVo_Uebergabe.png", uebergabe)
+        Using img = Image.FromStream(New MemoryStream(File.ReadAllBytes(uebergabe)))
+            Assert.Equal(New Size(40, 30), img.Size)
+        End Using
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
 End Class

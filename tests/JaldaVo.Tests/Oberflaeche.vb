@@ -189,6 +189,23 @@ Public Module Oberflaeche
         Return Ausfuehren(Function() CType(frm.tab_scr.SelectedTab.Controls(0).Controls(0), PictureBox).Image)
     End Function
 
+    ''' <summary>Mausereignis (Down, Move, Up) an einem Steuerelement, wie es das Programm erhält.</summary>
+    Public Sub Maus(ctrl As Control, art As String, x As Integer, y As Integer)
+        Dim m = GetType(Control).GetMethod("OnMouse" & art, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(ctrl, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>Tastendruck (KeyPress) an ein Formular.</summary>
+    Public Sub Taste(frm As Form, zeichen As Char)
+        Dim m = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(frm, {New KeyPressEventArgs(zeichen)})
+    End Sub
+
+    ''' <summary>Die Grafikfläche (PixelBox) des aktuellen Registers.</summary>
+    Public Function Flaeche(frm As Global.JaldaVo.Frm_JaldaVo) As PictureBox
+        Return Ausfuehren(Function() CType(frm.tab_scr.SelectedTab.Controls(0).Controls(0), PictureBox))
+    End Function
+
     ''' <summary>Offenes, nicht modales Formular dieses Typs (oder Nothing).</summary>
     Public Function OffenesFormular(Of TForm As Form)() As TForm
         Return Ausfuehren(Function() Application.OpenForms.OfType(Of TForm).LastOrDefault)
