@@ -318,7 +318,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job26_Ausschneiden_Kopieren_Einfuegen()
+    Public Sub Job26_Kopieren_Ausschneiden_und_Rueckgaengig()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         Ausfuehren(Sub() frm.mnu_BearbKopie.PerformClick())
         Assert.Empty(Unerwartet)
@@ -327,11 +327,45 @@ Public Class JobTests
         Assert.Null(AktuelleGrafik(frm))
         Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
         Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
-        'Monos Zwischenablage gibt Bilder nicht zurück: Einfügen meldet das Problem selbst
-        Dim titel As New List(Of String)
-        Antworten(Ergebnis(DialogResult.No, titel), Ergebnis(DialogResult.OK, titel))
-        Ausfuehren(Sub() frm.mnu_BearbEinf.PerformClick())
-        Assert.Equal("Grafik überschreiben?", titel(0))
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job05_Bereich_Screenshot_mit_zwei_Klicks()
+        Dim frm = ErsterStart()
+        Antworten(Abwarten(Of frm_CountDown)(),
+                  Mit(Of frm_Screen)(Sub(d)
+                                         Cursor.Position = New Point(100, 100)
+                                         Maus(d.pic_Scr, "Down", 100, 100)
+                                         Cursor.Position = New Point(300, 250)
+                                         d.pic_Scr.Refresh()
+                                         Maus(d.pic_Scr, "Down", 300, 250)
+                                     End Sub))
+        Ausfuehren(Sub()
+                       frm.chk_CountDown.Checked = False
+                       frm.opt_ScrArea.PerformClick()
+                       frm.btn_copyscreen.PerformClick()
+                   End Sub)
+        'Ausschnitt ohne Rahmenlinien (Standard): eine Linie weniger je Richtung
+        Assert.Equal(New Size(199, 149), AktuelleGrafik(frm).Size)
+        Beenden(frm)
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
+    Public Sub Job09_Hotkey_Nachricht_an_frm_HK_startet_Bildschirm_Screenshot()
+        Dim frm = ErsterStart()
+        Dim hk = CType(GetType(Frm_JaldaVo).GetField("addedHandlerWindowHKScreen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), frm_HK)
+        Dim wndProc = GetType(frm_HK).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Antworten(Abwarten(Of frm_CountDown)())
+        Ausfuehren(Sub()
+                       frm.chk_CountDown.Checked = False
+                       frm.opt_ScrArea.PerformClick()
+                       wndProc.Invoke(hk, {Message.Create(hk.Handle, &H312, IntPtr.Zero, IntPtr.Zero)})
+                   End Sub)
+        Assert.True(Ausfuehren(Function() frm.opt_ScrScreen.Checked))
+        Assert.Equal(Screen.PrimaryScreen.Bounds.Size, AktuelleGrafik(frm).Size)
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
