@@ -160,6 +160,11 @@ Partial Public Class frm_Save
         trb_jpgQuali.Value = CInt(nup_jpgQuali.Value)
         If tab_Opt.SelectedIndex = idx Then Tab_Opt_SelectedIndexChanged(tab_Opt, Nothing) Else tab_Opt.SelectedIndex = idx
     End Sub
+
+    Private Sub Frm_Save_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        'Verzeichnisleiste in die erste Zeile (Mono legt beim Anzeigen beide Leisten in Zeile 2)
+        ts_Verz.Location = New Point(0, 0)
+    End Sub
 #End Region
 
 #Region "Format und Vorschau"
