@@ -8,6 +8,8 @@ Public Class frm_InfoText
         Catch ex As EntryPointNotFoundException
         Catch ex As DllNotFoundException
         End Try
+        ' Unter Mono wächst das Textfeld über die Knöpfe; "Ja" liegt in der Reihenfolge dahinter.
+        btn_Ja.BringToFront()
         ' Collapse the selection so the text does not open highlighted.
         txt_info.SelectionStart = 0
         txt_info.SelectionLength = 0
