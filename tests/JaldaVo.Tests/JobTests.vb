@@ -7,11 +7,20 @@ Public Class JobTests
     <Fact>
     Public Sub Job02_Optionen_OK_uebernimmt_Einstellung()
         Dim frm = ErsterStart()
+        Dim zurueckgesetzt As Boolean
+        Dim titel As New List(Of String)
         Antworten(Mit(Of Frm_Opt)(Sub(o)
+                                      'Alle Kategorien zurücksetzen: Standard (Abfrage an); MS Paint gibt es hier nicht
+                                      o.chk_AllgAbfrGrafik.Checked = False
+                                      Antworten(Ergebnis(DialogResult.OK, titel), Ergebnis(DialogResult.OK, titel))
+                                      o.btn_ZurAlle.PerformClick()
+                                      zurueckgesetzt = o.chk_AllgAbfrGrafik.Checked
                                       o.chk_AllgAbfrGrafik.Checked = False
                                       o.btn_OK.PerformClick()
                                   End Sub))
         Ausfuehren(Sub() frm.mnu_ExOptionen.PerformClick())
+        Assert.True(zurueckgesetzt)
+        Assert.Equal({"Einstellungen zurücksetzen?", "Problem"}, titel)
         'ungespeicherter Screenshot: ohne Abfrage beendet
         Antworten(Abwarten(Of frm_CountDown)())
         Ausfuehren(Sub()
