@@ -140,8 +140,7 @@ Partial Public Class frm_Save
         End If
         Cbo_datName_TextChanged(cbo_datName, Nothing)
 
-        'Verzeichnisse 1-3 und Favoriten
-        VerzKnoepfeSetzen()
+        'Favoriten und Verzeichnisse 1-3
         FavoritenMenueAufbauen()
 
         'Startverzeichnis, sonst Eigene Bilder
@@ -430,20 +429,21 @@ Partial Public Class frm_Save
         For i As Integer = tb_Fav.DropDownItems.Count - 1 To 0 Step -1
             If tb_Fav.DropDownItems(i) IsNot tb_FavVerw Then tb_Fav.DropDownItems.RemoveAt(i)
         Next
-        If _arrFav Is Nothing OrElse _arrFav.Count = 0 Then Exit Sub
-        tb_Fav.DropDownItems.Add(New ToolStripSeparator)
-        For Each eintrag As Object In _arrFav
-            Dim teile() As String = eintrag.ToString.Split("|"c)
-            If teile.Length < 3 Then Continue For
-            Dim mi As New ToolStripMenuItem(teile(1)) With {.Tag = teile(2), .ToolTipText = teile(2)}
-            AddHandler mi.Click, Sub(s, ev) VerzeichnisWechseln(CType(s, ToolStripItem).Tag.ToString)
-            tb_Fav.DropDownItems.Add(mi)
-            Select Case teile(0)
-                Case "Verz.1" : tb_Verz1.Tag = teile(2)
-                Case "Verz.2" : tb_Verz2.Tag = teile(2)
-                Case "Verz.3" : tb_Verz3.Tag = teile(2)
-            End Select
-        Next
+        If _arrFav IsNot Nothing AndAlso _arrFav.Count > 0 Then
+            tb_Fav.DropDownItems.Add(New ToolStripSeparator)
+            For Each eintrag As Object In _arrFav
+                Dim teile() As String = eintrag.ToString.Split("|"c)
+                If teile.Length < 3 Then Continue For
+                Dim mi As New ToolStripMenuItem(teile(1)) With {.Tag = teile(2), .ToolTipText = teile(2)}
+                AddHandler mi.Click, Sub(s, ev) VerzeichnisWechseln(CType(s, ToolStripItem).Tag.ToString)
+                tb_Fav.DropDownItems.Add(mi)
+                Select Case teile(0)
+                    Case "Verz.1" : tb_Verz1.Tag = teile(2)
+                    Case "Verz.2" : tb_Verz2.Tag = teile(2)
+                    Case "Verz.3" : tb_Verz3.Tag = teile(2)
+                End Select
+            Next
+        End If
         VerzKnoepfeSetzen()
     End Sub
 
