@@ -22,11 +22,7 @@ Public Class JobTests
         Assert.True(zurueckgesetzt)
         Assert.Equal({"Einstellungen zurücksetzen?", "Problem"}, titel)
         'ungespeicherter Screenshot: ohne Abfrage beendet
-        Antworten(Abwarten(Of frm_CountDown)())
-        Ausfuehren(Sub()
-                       frm.chk_CountDown.Checked = False
-                       frm.btn_copyscreen.PerformClick()
-                   End Sub)
+        Screenshot(frm)
         Ausfuehren(Sub() frm.mnu_DatBeenden.PerformClick())
         Assert.True(Ausfuehren(Function() frm.IsDisposed))
         Assert.Empty(Unerwartet)
@@ -35,13 +31,8 @@ Public Class JobTests
     <Fact>
     Public Sub Job03_Warmstart_oeffnet_gesicherte_Grafik_der_letzten_Sitzung()
         Dim ordner As String = NeuerOrdner()
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"), Abwarten(Of frm_CountDown)())
-        Dim frm = ProgrammStarten(ordner)
-        Ausfuehren(Sub()
-                       frm.chk_CountDown.Checked = False
-                       frm.btn_copyscreen.PerformClick()
-                   End Sub)
+        Dim frm = ErsterStartIn(ordner)
+        Screenshot(frm)
         Beenden(frm)
         Assert.True(File.Exists(Path.Combine(ordner, "tempSic", "Sicherung_000.bmp")))
         frm = ProgrammStarten(ordner)
@@ -150,12 +141,7 @@ Public Class JobTests
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         Dim anzahl As Func(Of Integer) = Function() Ausfuehren(Function() frm.tab_scr.TabCount)
         Dim vorher As Integer = anzahl()
-        Antworten(Abwarten(Of frm_CountDown)())
-        Ausfuehren(Sub()
-                       frm.mnu_DatNeuReg.PerformClick()
-                       frm.chk_CountDown.Checked = False
-                       frm.btn_copyscreen.PerformClick()
-                   End Sub)
+        Screenshot(frm, neuesRegister:=True)
         Assert.Equal(vorher + 1, anzahl())
         'ein Klick löscht genau das eine Register, nach Rückfrage
         Antworten(Ergebnis(DialogResult.Yes))
@@ -221,14 +207,20 @@ Public Class JobTests
         Assert.True(zaehlen() > vorher)
     End Sub
 
+    ''' <summary>Zoom 100 % und Auswahlrahmen eingeschaltet.</summary>
+    Private Shared Sub RahmenModus(frm As Frm_JaldaVo)
+        frm.mnu_ScrZ0100.PerformClick()
+        frm.tb_ScrRbRhm.Checked = True
+        frm.tb_ScrRbRhm.PerformClick()
+        If Not frm.tb_ScrRbRhm.Checked Then frm.tb_ScrRbRhm.PerformClick()
+    End Sub
+
     ''' <summary>Auswahlrahmen bei 100 % von (x1, y1) nach (x2, y2) aufziehen.</summary>
-    Private Shared Sub RahmenAufziehen(frm As Frm_JaldaVo, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+    Private Shared Sub RahmenAufziehen(frm As Frm_JaldaVo, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer, Optional vorher As Action = Nothing)
         Dim pic = Flaeche(frm)
         Ausfuehren(Sub()
-                       frm.mnu_ScrZ0100.PerformClick()
-                       frm.tb_ScrRbRhm.Checked = True
-                       frm.tb_ScrRbRhm.PerformClick()
-                       If Not frm.tb_ScrRbRhm.Checked Then frm.tb_ScrRbRhm.PerformClick()
+                       RahmenModus(frm)
+                       If vorher IsNot Nothing Then vorher()
                        Maus(pic, "Down", x1, y1)
                        Maus(pic, "Move", x2, y2)
                        Maus(pic, "Down", x2, y2)
@@ -274,20 +266,8 @@ Public Class JobTests
     <Fact>
     Public Sub Job12_Magnet_Ecke_zieht_den_Rahmen_in_die_Ecke()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
-        Ausfuehren(Sub()
-                       frm.mnu_ScrZ0100.PerformClick()
-                       frm.tb_ScrRbRhm.Checked = True
-                       frm.tb_ScrRbRhm.PerformClick()
-                       If Not frm.tb_ScrRbRhm.Checked Then frm.tb_ScrRbRhm.PerformClick()
-                       Taste(frm, "E"c)
-                   End Sub)
-        Dim pic = Flaeche(frm)
-        Ausfuehren(Sub()
-                       Maus(pic, "Down", 2, 2)
-                       Maus(pic, "Move", 20, 15)
-                       Maus(pic, "Down", 20, 15)
-                       frm.tb_ScrRbTab.PerformClick()
-                   End Sub)
+        RahmenAufziehen(frm, 2, 2, 20, 15, Sub() Taste(frm, "E"c))
+        Ausfuehren(Sub() frm.tb_ScrRbTab.PerformClick())
         'ohne Magnet wäre der Ausschnitt 18 x 13; der Magnet setzt den Rahmen samt Linie vor die Ecke
         Assert.Equal(New Size(21, 16), AktuelleGrafik(frm).Size)
         Beenden(frm)

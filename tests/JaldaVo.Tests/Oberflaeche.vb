@@ -179,10 +179,25 @@ Public Module Oberflaeche
 
     ''' <summary>Erster Start in einem neuen Ordner (Standardeinstellungen), optional mit einer Grafik.</summary>
     Public Function ErsterStart(ParamArray bilder() As String) As Global.JaldaVo.Frm_JaldaVo
+        Return ErsterStartIn(NeuerOrdner(), bilder)
+    End Function
+
+    ''' <summary>Erster Start mit diesem Einstellungsordner: die Standardeinstellungen werden bestätigt.</summary>
+    Public Function ErsterStartIn(ordner As String, ParamArray bilder() As String) As Global.JaldaVo.Frm_JaldaVo
         Unerwartet.Clear()
         Antworten(Knopf("Ja"))
-        Return ProgrammStarten(NeuerOrdner(), bilder)
+        Return ProgrammStarten(ordner, bilder)
     End Function
+
+    ''' <summary>Bildschirm-Screenshot ohne Countdown, auf Wunsch in ein neues Register.</summary>
+    Public Sub Screenshot(frm As Global.JaldaVo.Frm_JaldaVo, Optional neuesRegister As Boolean = False)
+        Antworten(Abwarten(Of Global.JaldaVo.frm_CountDown)())
+        Ausfuehren(Sub()
+                       If neuesRegister Then frm.mnu_DatNeuReg.PerformClick()
+                       frm.chk_CountDown.Checked = False
+                       frm.btn_copyscreen.PerformClick()
+                   End Sub)
+    End Sub
 
     ''' <summary>Die Grafik im aktuellen Register.</summary>
     Public Function AktuelleGrafik(frm As Global.JaldaVo.Frm_JaldaVo) As Image

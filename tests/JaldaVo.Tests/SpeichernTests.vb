@@ -4,12 +4,6 @@ Imports JaldaVo
 <Collection("Oberflaeche")>
 Public Class SpeichernTests
 
-    Private Function Starten(ordner As String, ParamArray bilder() As String) As Frm_JaldaVo
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"))
-        Return ProgrammStarten(ordner, bilder)
-    End Function
-
     ''' <summary>Speichert über Speichern unter im Format des Registers idx; gibt den Dateipfad zurück.</summary>
     Private Function SpeichernUnter(frm As Frm_JaldaVo, ziel As String, name As String, idx As Integer, Optional einstellen As Action(Of frm_Save) = Nothing) As String
         Dim pfad As String = Nothing
@@ -28,9 +22,8 @@ Public Class SpeichernTests
 
     <Fact>
     Public Sub Speichern_unter_in_allen_Formaten_gibt_lesbare_Dateien_gleicher_Groesse()
-        Dim ordner As String = NeuerOrdner()
         Dim ziel As String = NeuerOrdner()
-        Dim frm = Starten(ordner, BildDatei(ziel, 40, 30))
+        Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
         Dim dateien As New List(Of String) From {
             SpeichernUnter(frm, ziel, "a", 0),
             SpeichernUnter(frm, ziel, "b", 1),
@@ -54,9 +47,8 @@ Public Class SpeichernTests
 
     <Fact>
     Public Sub Leerer_Name_sperrt_Speichern_vorhandene_Datei_nur_nach_Rueckfrage_und_Vergleich_oeffnet()
-        Dim ordner As String = NeuerOrdner()
         Dim ziel As String = NeuerOrdner()
-        Dim frm = Starten(ordner, BildDatei(ziel, 40, 30))
+        Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
         Dim vorher As Byte() = File.ReadAllBytes(Path.Combine(ziel, "bild.png"))
         Dim gesperrt As Boolean, offen As Boolean, vglGroesse As String = Nothing
         Dim titel As New List(Of String)
@@ -94,18 +86,10 @@ Public Class MehrfachSpeichernTests
 
     <Fact>
     Public Sub Alle_speichern_schreibt_zwei_Dateien_nach_Vorlage_in_der_festgelegten_Reihenfolge()
-        Dim ordner As String = NeuerOrdner()
         Dim ziel As String = NeuerOrdner()
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"))
-        Dim frm = ProgrammStarten(ordner, BildDatei(ziel, 40, 30))
-        'zweites Register mit einem Screenshot ohne Countdown
-        Antworten(Abwarten(Of frm_CountDown)())
-        Ausfuehren(Sub()
-                       frm.mnu_DatNeuReg.PerformClick()
-                       frm.chk_CountDown.Checked = False
-                       frm.btn_copyscreen.PerformClick()
-                   End Sub)
+        Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
+        'zweites Register mit einem Screenshot
+        Screenshot(frm, neuesRegister:=True)
         Dim dateien As List(Of String) = Nothing
         Antworten(Mit(Of frm_Save)(Sub(f)
                                        f.tb_cboVerz.Text = ziel
@@ -155,10 +139,8 @@ Public Class FavoritenTests
     Public Sub Favorit_aus_tb_FavVerw_steht_im_Menue_und_nach_Neustart()
         Dim ordner As String = NeuerOrdner()
         Dim ziel As String = NeuerOrdner()
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"))
         Dim bild As String = BildDatei(ziel, 20, 20)
-        Dim frm = ProgrammStarten(ordner, bild)
+        Dim frm = ErsterStartIn(ordner, bild)
         Antworten(FavVerwalten(ziel, Sub(fav)
                                          fav.btn_hinzufuegen.PerformClick()
                                          fav.opt_Verz1.Checked = True

@@ -5,9 +5,7 @@ Public Class StartTests
     <Fact>
     Public Sub Einstellungen_beim_Beenden_geschrieben_und_beim_naechsten_Start_gelesen()
         Dim ordner As String = NeuerOrdner()
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"))
-        Dim frm = ProgrammStarten(ordner)
+        Dim frm = ErsterStartIn(ordner)
         Assert.Equal(0, OffeneAntworten)
         Ausfuehren(Sub()
                        frm.chk_CountDown.Checked = False

@@ -58,9 +58,7 @@ Public Class UpdateTests
         Dim server As Process = ServerStarten(serverOrdner, port)
         'wie http_proxy=http://127.0.0.1:<Port>: die URL des Programms bleibt, der Server ist dieser Rechner
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
-        Unerwartet.Clear()
-        Antworten(Knopf("Ja"))
-        Dim frm = ProgrammStarten(ordner)
+        Dim frm = ErsterStartIn(ordner)
         Try
             Dim neuer = StatusPruefen(frm, Sub(lokal) File.WriteAllText(versionDatei, lokal & ".1"),
                                       Sub(f)
