@@ -189,8 +189,10 @@ Partial Public Class frm_Save
             Case ".png" : img.Save(stream, System.Drawing.Imaging.ImageFormat.Png)
             Case ".gif"
                 If cbo_gifDith.SelectedIndex = 1 Then
-                    _quGIF = frm_SpOpt.Quantisieren(New Bitmap(img))
-                    _quGIF.Save(stream, System.Drawing.Imaging.ImageFormat.Gif)
+                    'Die Quantisierung der Dialoggrafik aus der Vorschau wird beim Speichern wiederverwendet
+                    Dim qu As Bitmap = If(img Is _img AndAlso _quGIF IsNot Nothing, _quGIF, frm_SpOpt.Quantisieren(New Bitmap(img)))
+                    If img Is _img Then _quGIF = qu
+                    qu.Save(stream, System.Drawing.Imaging.ImageFormat.Gif)
                 Else
                     img.Save(stream, System.Drawing.Imaging.ImageFormat.Gif)
                 End If
