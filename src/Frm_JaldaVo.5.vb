@@ -106,6 +106,10 @@ Partial Public Class Frm_JaldaVo
                 Tb_ScrRbRiss_AuswahlClick(tb_ScrTbRiss_LinieLinear, Nothing)
             Case "Ge&strichelte Linie"
                 Tb_ScrRbRiss_AuswahlClick(tb_ScrTbRiss_LinieStri, Nothing)
+            Case "Ge&punktete Linie"
+                Tb_ScrRbRiss_AuswahlClick(tb_ScrTbRiss_LiniePunkt, Nothing)
+            Case "St&richpunktierte Linie"
+                Tb_ScrRbRiss_AuswahlClick(tb_ScrTbRiss_LinieStriPu, Nothing)
             Case "Ge&zackte Linie"
                 Tb_ScrRbRiss_AuswahlClick(tb_ScrTbRiss_LinieZacke, Nothing)
             Case "Ge&wellte Linie"

@@ -278,11 +278,13 @@ Partial Public Class Frm_Opt
             End If
         Next
 
-        ' A re-registration problem keeps the dialog open. The flag is cleared again so the next
-        ' attempt starts clean.
+        ' A re-registration problem keeps the dialog open, else OK closes it. The flag is cleared
+        ' again so the next attempt starts clean.
         If boolProblem = True Then
             boolProblem = False
             Me.DialogResult = Windows.Forms.DialogResult.None
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.OK
         End If
 
     End Sub

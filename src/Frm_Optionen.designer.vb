@@ -290,7 +290,6 @@ Partial Class Frm_Opt
         'btn_OK
         '
         Me.btn_OK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btn_OK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btn_OK.Location = New System.Drawing.Point(326, 483)
         Me.btn_OK.Name = "btn_OK"
         Me.btn_OK.Size = New System.Drawing.Size(75, 23)

@@ -30,9 +30,9 @@ Partial Public Class Frm_Opt
                 If chk_HKAreaALT.Checked Then zusatzTASTE_ALT = 1
                 If chk_HKAreaUMSCH.Checked Then zusatzTASTE_UMSCH = 4
         End Select
-        ' Alt gives 1 and Strg is multiplied by 2. Umschalt is already 4 and is multiplied by 4
-        ' again. Example: Alt+Umschalt gives 1 Or 16 = 17.
-        zusatzTasten = zusatzTASTE_ALT Or (zusatzTASTE_STRG * 2) Or (zusatzTASTE_UMSCH * 4)
+        ' Alt gives 1, Strg is multiplied by 2 and Umschalt is already 4, as in Frm_JaldaVo.
+        ' Example: Alt+Umschalt gives 1 Or 4 = 5.
+        zusatzTasten = zusatzTASTE_ALT Or (zusatzTASTE_STRG * 2) Or zusatzTASTE_UMSCH
 
         ' The first entry whose key starts with the same two characters wins. Without a match,
         ' hotkey keeps the value the caller passed in.

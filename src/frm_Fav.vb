@@ -225,7 +225,7 @@ Public Class frm_Fav
                             "Problem",
                             MessageBoxButtons.OK,
                             MessageBoxIcon.Error)
-            ' btn_OK carries DialogResult.OK, so resetting it to None keeps the dialog open for
+            ' Only a successful check sets DialogResult.OK; None keeps the dialog open for
             ' corrections.
             Me.DialogResult = DialogResult.None
             Exit Sub
@@ -297,7 +297,7 @@ Public Class frm_Fav
             End With
             _arrFav.Add(strItem)
         Next
-        Me.Close()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub Btn_Abbrechen_Click(ByVal sender As Object,

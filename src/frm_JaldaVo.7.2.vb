@@ -127,6 +127,10 @@ Partial Public Class frm_JaldaVo
                                 sett.ZoomOptimal_bis100 = Convert.ToBoolean(reader.ReadString)
                                 AnzStandard += 1
 
+                            ElseIf eigName = "ZoomFensterVariabel" Then
+                                sett.ZoomFensterVariabel = Convert.ToBoolean(reader.ReadString)
+                                AnzStandard += 1
+
                             ElseIf eigName = "Lupe" Then
                                 sett.Lupe = Convert.ToBoolean(reader.ReadString)
                                 AnzStandard += 1

@@ -1251,7 +1251,6 @@ Partial Class frm_Save
         'btn_Speichern
         '
         Me.btn_Speichern.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btn_Speichern.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btn_Speichern.Location = New System.Drawing.Point(474, 531)
         Me.btn_Speichern.Name = "btn_Speichern"
         Me.btn_Speichern.Size = New System.Drawing.Size(75, 23)

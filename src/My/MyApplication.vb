@@ -17,7 +17,11 @@ Namespace My
             For Each prozess In Prozesse
                 ' The current process matches its own name too, so a single running copy already
                 ' counts as 1.
-                If prozess.ProcessName.StartsWith(Pfadname) = True Then Prozesszahl += 1
+                Try
+                    If prozess.ProcessName.StartsWith(Pfadname) = True Then Prozesszahl += 1
+                Catch ex As InvalidOperationException
+                    ' The process has exited meanwhile and is not counted.
+                End Try
             Next
 
             If Prozesszahl > 1 Then
