@@ -9,7 +9,17 @@ Public Class JobTests
         Dim frm = ErsterStart()
         Dim zurueckgesetzt As Boolean
         Dim titel As New List(Of String)
+        Dim offen As Boolean
         Antworten(Mit(Of Frm_Opt)(Sub(o)
+                                      'Tastenkombination ohne Taste: Meldung, der Dialog bleibt offen
+                                      Dim geschlossen As Boolean
+                                      AddHandler o.FormClosed, Sub() geschlossen = True
+                                      o.chk_HKScrOK.Checked = True
+                                      o.cbo_HKScrHotKey.SelectedIndex = 0
+                                      Antworten(Ergebnis(DialogResult.OK, titel))
+                                      o.btn_OK.PerformClick()
+                                      offen = Not geschlossen
+                                      o.chk_HKScrOK.Checked = False
                                       'Alle Kategorien zurücksetzen: Standard (Abfrage an); MS Paint gibt es hier nicht
                                       o.chk_AllgAbfrGrafik.Checked = False
                                       Antworten(Ergebnis(DialogResult.OK, titel), Ergebnis(DialogResult.OK, titel))
@@ -19,8 +29,9 @@ Public Class JobTests
                                       o.btn_OK.PerformClick()
                                   End Sub))
         Ausfuehren(Sub() frm.mnu_ExOptionen.PerformClick())
+        Assert.True(offen)
         Assert.True(zurueckgesetzt)
-        Assert.Equal({"Einstellungen zurücksetzen?", "Problem"}, titel)
+        Assert.Equal({"Problem", "Einstellungen zurücksetzen?", "Problem"}, titel)
         'ungespeicherter Screenshot: ohne Abfrage beendet
         Screenshot(frm)
         Ausfuehren(Sub() frm.mnu_DatBeenden.PerformClick())

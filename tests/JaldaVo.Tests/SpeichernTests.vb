@@ -59,9 +59,11 @@ Public Class SpeichernTests
                                        f.cbo_datName.Text = "  "
                                        gesperrt = Not f.btn_Speichern.Enabled
                                        f.cbo_datName.Text = "bild"
+                                       Dim geschlossen As Boolean
+                                       AddHandler f.FormClosed, Sub() geschlossen = True
                                        Antworten(Ergebnis(DialogResult.No, titel))
                                        f.btn_Speichern.PerformClick()
-                                       offen = f.DialogResult = DialogResult.None
+                                       offen = Not geschlossen
                                        f.tab_Opt.SelectedTab = f.tab_Vgl
                                        Antworten(Mit(Of frm_SpOpt)(Sub(v)
                                                                        vglGroesse = v.lbl_pngDatGrWert.Text
