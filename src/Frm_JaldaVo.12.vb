@@ -517,12 +517,11 @@ Partial Public Class Frm_JaldaVo
             ' fixed, so each call overwrites the previous handover file of the same extension.
             strDatei = settPfad & "JaldaVo_Uebergabe" & strEndung
             Try
-                ' A clone is put on the clipboard and saved, and only the clone is disposed, so
-                ' aktPic keeps its own image.
+                ' A clone is put on the clipboard and saved, so aktPic keeps its own image. The
+                ' clone stays alive: the clipboard may hold that very object.
                 Dim bild As Image = CType(aktPic.Image.Clone(), Image)
                 Clipboard.SetImage(bild)
                 bild.Save(strDatei)
-                bild.Dispose()
             Catch ex As Exception
                 MessageBox.Show("Problem beim Kopieren der Grafik in die Zwischenablage bzw. bei der Erzeugung der temporären Datei." & vbCrLf & vbCrLf &
                                 "Originalfehlermeldung:" & vbCrLf & ex.Message, "Problem mit Zwischenablage",

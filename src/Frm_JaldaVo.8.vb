@@ -340,7 +340,6 @@ Partial Public Class Frm_JaldaVo
                     ' - Grafik ausschneiden und in Zwischenablage
                     Dim imgX As Image = aktPic.Image.Clone
                     Clipboard.SetImage(imgX)
-                    imgX.Dispose()
                     'Register-Bezeichnung um Klammern korrigieren
                     Dim regTitel As String = aktReg.Text
                     ' A bracketed title loses its brackets. "[abc]" has length 5, and Substring(1,
@@ -389,14 +388,12 @@ Partial Public Class Frm_JaldaVo
                         Dim imgSource As Bitmap = Bitmap.FromStream(stream)
                         Dim imgZiel As Bitmap = imgSource.Clone(rcRb, PixelFormat.DontCare)
                         Clipboard.SetImage(imgZiel)
-                        imgZiel.Dispose()
                     End If
                 Else
                     ' kein Rahmen sichtbar
                     ' - Grafik/Ausschnitt kopieren und in Zwischenablage
                     Dim imgX As Image = aktPic.Image.Clone
                     Clipboard.SetImage(imgX)
-                    imgX.Dispose()
                 End If
             Catch ex As Exception
                 If objRb.Status = AuswahlrahmenStatus.Erfassen Then

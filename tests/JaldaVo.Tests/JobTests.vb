@@ -320,11 +320,22 @@ Public Class JobTests
     <Fact>
     Public Sub Job26_Kopieren_Ausschneiden_und_Rueckgaengig()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
-        Ausfuehren(Sub() frm.mnu_BearbKopie.PerformClick())
+        'die Abfrage der Zwischenablage (Zeitgeber) bleibt danach ohne Meldung
+        Dim abfrage = GetType(Frm_JaldaVo).GetMethod("TmClp_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ausfuehren(Sub()
+                       frm.mnu_BearbKopie.PerformClick()
+                       abfrage.Invoke(frm, {frm.tmClp, EventArgs.Empty})
+                   End Sub)
         Assert.Empty(Unerwartet)
-        'Ausschneiden leert das Register, Rückgängig holt die Grafik zurück
+        'Ausschneiden leert das Register; Einfügen: Mono gibt kein Bild zurück, das Programm meldet es
+        Dim titel As New List(Of String)
+        Antworten(Ergebnis(DialogResult.OK, titel))
         Ausfuehren(Sub() frm.mnu_BearbAusschn.PerformClick())
         Assert.Null(AktuelleGrafik(frm))
+        Ausfuehren(Sub() frm.mnu_BearbEinf.PerformClick())
+        Assert.Equal({"Problem mit der Zwischenablage"}, titel)
+        'Rückgängig nimmt das Einfügen und das Ausschneiden zurück
+        Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
         Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
         Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
         Beenden(frm)
