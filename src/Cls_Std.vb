@@ -112,6 +112,9 @@ Public Class Cls_std
 
         Dim mmX As Single = .HorizontalResolution '1 Inch = 25,4 Millimeter
         Dim mmY As Single = .VerticalResolution
+        ' Unter Mono hat eine neue Bitmap die Auflösung 0; Windows gibt ihr die des Bildschirms (96)
+        If mmX = 0 Then mmX = 96
+        If mmY = 0 Then mmY = 96
         ' Index 0 is unused, and the values sit in 1 to 8.
         Dim O(8) As Single
         O(1) = .Width    'Breite Original-Grafik in Pixel (Grafik)

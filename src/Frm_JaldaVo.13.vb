@@ -312,6 +312,9 @@ Partial Public Class Frm_JaldaVo
                     ' removed tab is recorded.
                     Undo_speichern(0, regBez, Nothing)
                     tab_scr.TabPages.Remove(regPic)
+                    ' Windows selects the first tab when the selected page is removed; Mono keeps
+                    ' the index, which then points at the next page, and raises no event.
+                    tab_scr.SelectedIndex = 0
                 Else
                     'Bestätigung falls Grafik vorhanden ist
                     Dim txt_msg As String = "Aktuelles Register '" & regBez & "' löschen?"
@@ -333,6 +336,7 @@ Partial Public Class Frm_JaldaVo
                         Undo_speichern(0, regBez, regBoxen.Image)
 
                         tab_scr.TabPages.Remove(regPic)
+                        tab_scr.SelectedIndex = 0
                     End If
                 End If
                 Menue_Toolbar_GrafikSteuerung(Nothing)
@@ -467,9 +471,9 @@ Partial Public Class Frm_JaldaVo
 
                     'Status auf unbearbeitet setzen
                     regPic.Tag = GrafikStatus.NONE
-                    ' Rewriting the name from the index drops both the brackets and the star, so
-                    ' the tab is unmarked and counts as saved. For example, index 7 becomes "007".
-                    regPic.Text = aktReg.ToString("000")
+                    ' The tab keeps its own number without brackets and star, so it is unmarked
+                    ' and counts as saved. For example, "[007*]" becomes "007".
+                    regPic.Text = regBez
 
                     Menue_Toolbar_GrafikSteuerung(Nothing)
                 End If
@@ -516,13 +520,15 @@ Partial Public Class Frm_JaldaVo
         pathKopfText = String.Empty
 
         ' Normalises the tab name to its three digits and remembers the unsaved star. "007*" gives
-        ' "007" with "*", and the marked form "[007*]" gives "007" with "*". "[007*]" ends in "]",
-        ' so only the ElseIf branch catches it.
+        ' "007" with "*", the marked form "[007*]" gives "007" with "*" and "[007]" gives "007".
+        ' "[007*]" ends in "]", so only the first ElseIf branch catches it.
         If element.EndsWith("*") Then
             sternKennung = "*"
             element = element.Substring(0, 3)
         ElseIf element.EndsWith("*]") Then
             sternKennung = "*"
+            element = element.Substring(1, 3)
+        ElseIf element.StartsWith("[") Then
             element = element.Substring(1, 3)
         End If
 

@@ -431,11 +431,14 @@ Partial Public Class Frm_JaldaVo
     ''' </summary>
     Private Sub Tb_ScrMagR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_ScrMagR.Click, mnu_ScrMagRand.Click, cnm_MagRand.Click
         'Gleich wie Menü Ausführen > Seitenrand Magnet
-        System.Windows.Forms.SendKeys.Send("R")
+        ' The key handler is called directly: Mono's SendKeys hands the key only to the active
+        ' window's active control, and with no active window (X11 without window manager) the
+        ' key was dropped.
+        Frm_JaldaVo_KeyPress(Me, New KeyPressEventArgs("R"c))
     End Sub
 
     Private Sub Tb_ScrMagE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_ScrMagE.Click, mnu_ScrMagEcke.Click, cnm_MagEcke.Click
-        System.Windows.Forms.SendKeys.Send("E")
+        Frm_JaldaVo_KeyPress(Me, New KeyPressEventArgs("E"c))
     End Sub
 #End Region
 

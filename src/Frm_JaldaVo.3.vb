@@ -66,6 +66,9 @@ Partial Public Class Frm_JaldaVo
                                 End If
                             End If
                         Next
+                        ' The first tab is selected, as Windows does after removing the selected
+                        ' page (Mono does not).
+                        tab_scr.SelectedIndex = 0
                     End If
                 End If
             End If

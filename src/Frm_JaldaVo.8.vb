@@ -304,6 +304,9 @@ Partial Public Class Frm_JaldaVo
                 ' and last tabs remain.
                 tab_scr.TabPages.RemoveAt(1)
             Next
+            ' The first tab is selected, as Windows does after removing the selected page (Mono
+            ' does not), so its picture is the one cleared below.
+            tab_scr.SelectedIndex = 0
             ' Inhalt der Picturbox explizit löschen
             aktPic.Image = Nothing
             tab_scr.TabPages.Item(0).Tag = Frm_JaldaVo.GrafikStatus.NONE

@@ -687,8 +687,9 @@ Ausstieg:
     End Sub
 
     ''' <summary>
-    ''' Returns the index of the first tab whose text starts with Bezeichnung. Nothing or an empty
-    ''' string gives the last tab, and no match gives 0.
+    ''' Returns the index of the first tab whose text starts with Bezeichnung, both taken without
+    ''' the mark "[", so "001" finds "[001*]". Nothing or an empty string gives the last tab, and no
+    ''' match gives 0.
     ''' </summary>
     Private Function registerIndex_aus_Bez(ByVal Bezeichnung As String) As Integer
         Dim intIndex As Integer
@@ -698,7 +699,7 @@ Ausstieg:
         End If
 
         For intIndex = 0 To (tab_scr.TabCount - 1)
-            If tab_scr.TabPages.Item(intIndex).Text.StartsWith(Bezeichnung) = True Then
+            If tab_scr.TabPages.Item(intIndex).Text.TrimStart("["c).StartsWith(Bezeichnung.TrimStart("["c)) = True Then
                 Return intIndex
             End If
         Next intIndex

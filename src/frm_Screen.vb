@@ -152,9 +152,6 @@ Public Class frm_Screen
             pktRU = pic_Scr.PointToScreen(rbPosRU)
             Dim intX_1, intX_2 As Integer       'X + X_Breite
             intX_1 = rbPosLO.X : intX_2 = rbPosRU.X
-            ' A zero-width selection leaves here with rbStatus already at 2, so later clicks
-            ' match neither branch.
-            If intX_2 - intX_1 = 0 Then Exit Sub
             If intX_1 > intX_2 Then     'x-Werte tauschen
                 Dim tmp As Integer = intX_1 : intX_1 = intX_2 : intX_2 = tmp
             End If
@@ -179,11 +176,13 @@ Public Class frm_Screen
                 rcWindow.Height = intY_2 - intY_1 + 1
             End If
             _rec = rcWindow     'Aufzeichnungs-Bereich im Hauptfenster setzen
-            ' The dialog closes when either side is positive. Tag returns the box height
-            ' setting ("1" or "2") as text.
-            If rcWindow.Height > 0 Or rcWindow.Width > 0 Then
+            ' The dialog closes when both sides are positive, else the selection starts again.
+            ' Tag returns the box height setting ("1" or "2") as text.
+            If rcWindow.Height > 0 And rcWindow.Width > 0 Then
                 Me.Tag = _fGr.ToString
                 Me.DialogResult = DialogResult.OK       'und Dialog beenden
+            Else
+                rbStatus = 0
             End If
             anzeigeAktualisieren()              'Anzeige neu erstellen
         End If

@@ -91,7 +91,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job13_15_Skalieren_Drehen_Rueckgaengig_Wiederholen()
-        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Dim ordner As String = NeuerOrdner()
+        Dim frm = ErsterStart(BildDatei(ordner, 40, 30))
+        'zweite Grafik im markierten Register [001]: Rückgängig bleibt in diesem Register
+        Ausfuehren(Sub() frm.mnu_DatNeuReg.PerformClick())
+        Ablegen(frm, BildDatei(ordner, 40, 30, "zwei.png"))
+        Assert.Equal("[001]", Ausfuehren(Function() frm.tab_scr.SelectedTab.Text))
         Antworten(Mit(Of frm_grafBearb)(Sub(d)
                                             d.tab_Ausw.SelectedTab = d.tab_rot
                                             d.opt_rot090.Checked = True
@@ -119,15 +124,18 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job14_Grafikinfo_nennt_die_Groesse()
-        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        'Screenshot: eine neue Bitmap hat unter Mono 0 dpi, die Millimeter gelten dann für 96 dpi
+        Dim frm = ErsterStart()
+        Screenshot(frm)
         Dim text As String = Nothing
         Antworten(Mit(Of frm_InfoText)(Sub(d)
                                            text = d.txt_info.Text
                                            d.Close()
                                        End Sub))
         Ausfuehren(Sub() frm.mnu_GrafInfo.PerformClick())
-        Assert.Contains("40", text)
-        Assert.Contains("30", text)
+        Dim gr As Size = Screen.PrimaryScreen.Bounds.Size
+        Assert.Contains(gr.Width.ToString, text)
+        Assert.Contains((gr.Width * 25.4 / 96).ToString("F2") & " x " & (gr.Height * 25.4 / 96).ToString("F2"), text)
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
@@ -149,22 +157,23 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job20_Register_neu_markieren_loeschen()
-        Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
+        Dim frm = ErsterStart()
         Dim anzahl As Func(Of Integer) = Function() Ausfuehren(Function() frm.tab_scr.TabCount)
         Dim vorher As Integer = anzahl()
         Screenshot(frm, neuesRegister:=True)
         Assert.Equal(vorher + 1, anzahl())
-        'ein Klick löscht genau das eine Register, nach Rückfrage
+        'ein Klick löscht genau das eine Register, nach Rückfrage; das verbleibende ist das aktuelle
         Antworten(Ergebnis(DialogResult.Yes))
         Ausfuehren(Sub() frm.mnu_DatLoeschReg.PerformClick())
         Assert.Equal(vorher, anzahl())
-        'Grafik im ersten Register löschen, nach Rückfrage
+        Ablegen(frm, BildDatei(NeuerOrdner(), 40, 30))
+        Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
+        'Grafik im Register 002 an Position 1 löschen, nach Rückfrage: es behält seine Nummer
+        Screenshot(frm, neuesRegister:=True)
         Antworten(Ergebnis(DialogResult.Yes))
-        Ausfuehren(Sub()
-                       frm.tab_scr.SelectedIndex = 0
-                       frm.mnu_DatLoeschGraf.PerformClick()
-                   End Sub)
+        Ausfuehren(Sub() frm.mnu_DatLoeschGraf.PerformClick())
         Assert.Null(AktuelleGrafik(frm))
+        Assert.Equal({"002", "1"}, Ausfuehren(Function() {frm.tab_scr.SelectedTab.Text, frm.tab_scr.SelectedIndex.ToString}))
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
@@ -277,7 +286,7 @@ Public Class JobTests
     <Fact>
     Public Sub Job12_Magnet_Ecke_zieht_den_Rahmen_in_die_Ecke()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
-        RahmenAufziehen(frm, 2, 2, 20, 15, Sub() Taste(frm, "E"c))
+        RahmenAufziehen(frm, 2, 2, 20, 15, Sub() frm.mnu_ScrMagEcke.PerformClick())
         Ausfuehren(Sub() frm.tb_ScrRbTab.PerformClick())
         'ohne Magnet wäre der Ausschnitt 18 x 13; der Magnet setzt den Rahmen samt Linie vor die Ecke
         Assert.Equal(New Size(21, 16), AktuelleGrafik(frm).Size)
@@ -305,13 +314,12 @@ Public Class JobTests
     Public Sub Job21_Grafik_per_Drag_and_Drop_oeffnen()
         Dim frm = ErsterStart()
         Dim bild As String = BildDatei(NeuerOrdner(), 40, 30)
-        Dim m = GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {bild}), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
+        Ablegen(frm, bild)
         Assert.Equal(New Size(40, 30), AktuelleGrafik(frm).Size)
         'mehr als eine Datei: Hinweis, nichts geöffnet
         Dim titel As New List(Of String)
         Antworten(Ergebnis(DialogResult.OK, titel))
-        Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {bild, bild}), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
+        Ablegen(frm, bild, bild)
         Assert.Equal({"Info"}, titel)
         Beenden(frm)
         Assert.Empty(Unerwartet)
@@ -347,6 +355,12 @@ Public Class JobTests
         Dim frm = ErsterStart()
         Antworten(Abwarten(Of frm_CountDown)(),
                   Mit(Of frm_Screen)(Sub(d)
+                                         'Auswahl ohne Höhe: die Auswahl beginnt von vorn
+                                         Cursor.Position = New Point(100, 100)
+                                         Maus(d.pic_Scr, "Down", 100, 100)
+                                         Cursor.Position = New Point(300, 100)
+                                         d.pic_Scr.Refresh()
+                                         Maus(d.pic_Scr, "Down", 300, 100)
                                          Cursor.Position = New Point(100, 100)
                                          Maus(d.pic_Scr, "Down", 100, 100)
                                          Cursor.Position = New Point(300, 250)

@@ -210,6 +210,12 @@ Public Module Oberflaeche
         m.Invoke(ctrl, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>Dateien auf das Hauptfenster ziehen und ablegen (DragDrop).</summary>
+    Public Sub Ablegen(frm As Form, ParamArray dateien() As String)
+        Dim m = GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, dateien), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
+    End Sub
+
     ''' <summary>Tastendruck (KeyPress) an ein Formular.</summary>
     Public Sub Taste(frm As Form, zeichen As Char)
         Dim m = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
