@@ -568,8 +568,9 @@ Partial Public Class Frm_JaldaVo
                     Exit Sub
                 End If
                 Try
-                    ' aktuelles Register unter Ausgangsdatei speichern
-                    aktPic.Image.Save(pfadg & vtr & namg)                       ' alternativ File.Copy()
+                    ' aktuelles Register unter Ausgangsdatei speichern, im Format, das die Dateiendung nennt
+                    Dim codec As ImageCodecInfo = ImageCodecInfo.GetImageEncoders.First(Function(c) c.FilenameExtension.ToLower.Split(";"c).Contains("*" & IO.Path.GetExtension(namg).ToLower))
+                    aktPic.Image.Save(pfadg & vtr & namg, New ImageFormat(codec.FormatID))     ' alternativ File.Copy()
                     stb_Allg.Text = "Grafik gespeichert"
                     aktReg.Tag = GrafikStatus.GESPEICHERT
                     Menue_Toolbar_GrafikSteuerung(Nothing)

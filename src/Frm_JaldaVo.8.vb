@@ -46,10 +46,6 @@ Partial Public Class Frm_JaldaVo
         Else
             frm_sp.cbo_tifCompr.SelectedIndex = 0
         End If
-        ' 3.3) View-Optionen
-        ' Splitter-Positionen holen aus Programm-Einstellungen
-        frm_sp.spl_Dat_Opt.SplitterDistance = sett.Speichern_SplitterPos_ListView
-        frm_sp.spl_Vor.SplitterDistance = sett.Speichern_SplitterPos_Vorschau
         ' 3.4) Mutli-Optionen
         ' Letzte Vorlage aus Einstellungen wiederherstellen
         frm_sp.txt_MTempl.Text = sett.Speichern_MultiVorlage
@@ -71,6 +67,11 @@ Partial Public Class Frm_JaldaVo
         End If
         frm_sp.Width = sett.FensterSave_Breite
         frm_sp.Height = sett.FensterSave_Hoehe
+        ' 3.3) View-Optionen
+        ' Splitter-Positionen holen aus Programm-Einstellungen, erst nach der Fenstergröße: sonst
+        ' verschiebt die Größenänderung sie bei jedem Aufruf
+        frm_sp.spl_Dat_Opt.SplitterDistance = sett.Speichern_SplitterPos_ListView
+        frm_sp.spl_Vor.SplitterDistance = sett.Speichern_SplitterPos_Vorschau
         '
         frm_sp.tb_Verz1.Tag = sett.Speichern_Verzeichnis(0)
         frm_sp.tb_Verz2.Tag = sett.Speichern_Verzeichnis(1)
@@ -114,7 +115,9 @@ Partial Public Class Frm_JaldaVo
                         strDatNamReg = regArrSavePath(i)
                     End If
                 Next
-            Else
+            ElseIf imgSp Is aktPic.Image Then
+                ' Only a save of the tab's own image gives the tab that file; a saved selection
+                ' frame content leaves the tab as it is.
                 aktReg.Tag = Frm_JaldaVo.GrafikStatus.GESPEICHERT
                 strDatNamReg = frm_sp.cbo_datName.Tag.ToString
             End If

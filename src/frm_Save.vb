@@ -260,6 +260,7 @@ Partial Public Class frm_Save
     Private Sub Btn_Vgl_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Vgl.Click
         Dim frmVgl As New frm_SpOpt(0)
         frmVgl.pic_ori.Image = _img
+        frmVgl.nup_jpgQuali.Value = nup_jpgQuali.Value
         frmVgl.ShowDialog()
     End Sub
 
@@ -425,9 +426,10 @@ Partial Public Class frm_Save
 #Region "Favoriten"
     ''' <summary>
     ''' Baut das Menü tb_Fav aus den Favoriten ("Zuw|Bez|Pfad") auf und setzt die
-    ''' Verzeichnisknöpfe, denen ein Favorit zugeordnet ist.
+    ''' Verzeichnisknöpfe, denen ein Favorit zugeordnet ist; die übrigen sind nicht zugewiesen.
     ''' </summary>
     Private Sub FavoritenMenueAufbauen()
+        tb_Verz1.Tag = String.Empty : tb_Verz2.Tag = String.Empty : tb_Verz3.Tag = String.Empty
         For i As Integer = tb_Fav.DropDownItems.Count - 1 To 0 Step -1
             If tb_Fav.DropDownItems(i) IsNot tb_FavVerw Then tb_Fav.DropDownItems.RemoveAt(i)
         Next
@@ -521,6 +523,19 @@ Partial Public Class frm_Save
     Private Sub Btn_MultiOrder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_MultiOrder.Click
         Dim frmMulti As New frm_MultiPreview(_arrMultiImg, _arrMultiID, _arrMultiPath)
         frmMulti.ShowDialog()
+    End Sub
+
+    'Doppelklick auf "<>": Platzhalter an der Cursorposition in die Vorlage bzw. Vorlage in den Dateinamen
+    Private Sub Lbl_MDatEinf_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbl_MDatEinf.DoubleClick
+        txt_MTempl.SelectedText = "{D}"
+    End Sub
+
+    Private Sub Lbl_MNrEinf_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbl_MNrEinf.DoubleClick
+        txt_MTempl.SelectedText = "{#}"
+    End Sub
+
+    Private Sub Lbl_MTempl_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbl_MTempl.DoubleClick
+        cbo_datName.Text = txt_MTempl.Text
     End Sub
 #End Region
 End Class

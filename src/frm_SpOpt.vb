@@ -159,8 +159,9 @@ Public Class frm_SpOpt
     ' on every change.
     pic_ori.Image.Save(stream, encJPG, encParamsJPG)
     ' The stream stays open because an Image created by FromStream needs its stream for as long as
-    ' the image lives.
-    pic_vorJPG.Image = Image.FromStream(stream)
+    ' the image lives. Mono draws such a JPEG unscaled (zoom 1) as a white box, a Bitmap copy of it
+    ' is drawn.
+    pic_vorJPG.Image = New Bitmap(Image.FromStream(stream))
     ' Floating division: 153600 bytes shows as 150.00.
     Dim fsz As Single = stream.Length / 1024
     lbl_jpgDatGrWert.Text = fsz.ToString("F2")

@@ -67,7 +67,7 @@ Public Class frm_onlUpdate
         lbl_03LokalVw.Tag = status1
         '
     End Sub
-    Private Sub Chk_CheckedChanged(sender As Object, e As EventArgs) Handles chk_UpdateVw.CheckedChanged, chk_UpdateHilfe.CheckedChanged, chk_UpdateExe.CheckedChanged
+    Private Sub Chk_CheckedChanged(sender As Object, e As EventArgs) Handles chk_UpdateVw.CheckedChanged, chk_UpdateHilfe.CheckedChanged, chk_UpdateExe.CheckedChanged, chk_UpdateZus.CheckedChanged
         Dim itemanzahl As Byte = 0
         If chk_UpdateExe.Checked = True Then itemanzahl += 1
         If chk_UpdateZus.Checked = True Then itemanzahl += 1

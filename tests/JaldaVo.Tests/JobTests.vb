@@ -236,7 +236,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>Auswahlrahmen bei 100 % von (x1, y1) nach (x2, y2) aufziehen.</summary>
-    Private Shared Sub RahmenAufziehen(frm As Frm_JaldaVo, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer, Optional vorher As Action = Nothing)
+    Friend Shared Sub RahmenAufziehen(frm As Frm_JaldaVo, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer, Optional vorher As Action = Nothing)
         Dim pic = Flaeche(frm)
         Ausfuehren(Sub()
                        RahmenModus(frm)

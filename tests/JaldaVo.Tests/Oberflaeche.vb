@@ -216,6 +216,11 @@ Public Module Oberflaeche
         Ausfuehren(Sub() m.Invoke(frm, {New DragEventArgs(New DataObject(DataFormats.FileDrop, dateien), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)}))
     End Sub
 
+    ''' <summary>Doppelklick auf ein Steuerelement, wie es das Programm erhält.</summary>
+    Public Sub Doppelklick(ctrl As Control)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctrl, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Tastendruck (KeyPress) an ein Formular.</summary>
     Public Sub Taste(frm As Form, zeichen As Char)
         Dim m = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -24,15 +24,25 @@ Public Class SpeichernTests
     Public Sub Speichern_unter_in_allen_Formaten_gibt_lesbare_Dateien_gleicher_Groesse()
         Dim ziel As String = NeuerOrdner()
         Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
+        'die Trennlinien kommen nach jedem OK unverändert zurück
+        Dim teilung As New List(Of Integer)
+        Dim teilungMerken As Action(Of frm_Save) = Sub(f) teilung.AddRange({f.spl_Dat_Opt.SplitterDistance, f.spl_Vor.SplitterDistance})
         Dim dateien As New List(Of String) From {
-            SpeichernUnter(frm, ziel, "a", 0),
+            SpeichernUnter(frm, ziel, "a", 0, teilungMerken),
             SpeichernUnter(frm, ziel, "b", 1),
             SpeichernUnter(frm, ziel, "c", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 0),
             SpeichernUnter(frm, ziel, "d", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 1),
             SpeichernUnter(frm, ziel, "e", 3, Sub(f) f.nup_jpgQuali.Value = 10),
             SpeichernUnter(frm, ziel, "f", 3, Sub(f) f.nup_jpgQuali.Value = 95),
             SpeichernUnter(frm, ziel, "g", 4, Sub(f) f.cbo_tifCompr.SelectedIndex = 0),
-            SpeichernUnter(frm, ziel, "h", 4, Sub(f) f.cbo_tifCompr.SelectedIndex = 1)}
+            SpeichernUnter(frm, ziel, "h", 4, Sub(f)
+                                                  f.cbo_tifCompr.SelectedIndex = 1
+                                                  teilungMerken(f)
+                                              End Sub)}
+        Assert.Equal(teilung.Take(2), teilung.Skip(2))
+        'Datei > Speichern schreibt das Format der Endung (.tif), nicht das geladene PNG
+        Ausfuehren(Sub() frm.mnu_DatSpeich.PerformClick())
+        Assert.Equal(New Byte() {&H49, &H49}, File.ReadAllBytes(dateien(7)).Take(2))
         Assert.Equal({"a.bmp", "b.png", "c.gif", "d.gif", "e.jpg", "f.jpg", "g.tif", "h.tif"}, dateien.Select(Function(d) Path.GetFileName(d)))
         For Each d In dateien
             Using img = Image.FromFile(d)
@@ -46,11 +56,35 @@ Public Class SpeichernTests
     End Sub
 
     <Fact>
+    Public Sub Auswahl_speichern_laesst_dem_Register_seine_Datei()
+        Dim ziel As String = NeuerOrdner()
+        Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
+        JobTests.RahmenAufziehen(frm, 5, 5, 25, 20)
+        Antworten(Mit(Of frm_Save)(Sub(f)
+                                       f.tb_cboVerz.Text = ziel
+                                       f.tb_btnVerzWechsel.PerformClick()
+                                       f.tab_Opt.SelectedIndex = 1
+                                       f.cbo_datName.Text = "sel"
+                                       f.btn_Speichern.PerformClick()
+                                   End Sub))
+        Ausfuehren(Sub() frm.mnu_DatSpeichRhm.PerformClick())
+        Dim auswahl As Byte() = File.ReadAllBytes(Path.Combine(ziel, "sel.png"))
+        'Datei > Speichern schreibt die Grafik des Registers in seine eigene Datei, nicht in sel.png
+        Ausfuehren(Sub() frm.mnu_DatSpeich.PerformClick())
+        Beenden(frm)
+        Assert.Equal(auswahl, File.ReadAllBytes(Path.Combine(ziel, "sel.png")))
+        Using img = Image.FromStream(New MemoryStream(auswahl))
+            Assert.Equal(New Size(20, 15), img.Size)
+        End Using
+        Assert.Empty(Unerwartet)
+    End Sub
+
+    <Fact>
     Public Sub Leerer_Name_sperrt_Speichern_vorhandene_Datei_nur_nach_Rueckfrage_und_Vergleich_oeffnet()
         Dim ziel As String = NeuerOrdner()
         Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
         Dim vorher As Byte() = File.ReadAllBytes(Path.Combine(ziel, "bild.png"))
-        Dim gesperrt As Boolean, offen As Boolean, vglGroesse As String = Nothing
+        Dim gesperrt As Boolean, offen As Boolean, vglGroesse As String = Nothing, vglJpg As Decimal
         Dim titel As New List(Of String)
         Antworten(Mit(Of frm_Save)(Sub(f)
                                        f.tb_cboVerz.Text = ziel
@@ -65,8 +99,10 @@ Public Class SpeichernTests
                                        f.btn_Speichern.PerformClick()
                                        offen = Not geschlossen
                                        f.tab_Opt.SelectedTab = f.tab_Vgl
+                                       f.nup_jpgQuali.Value = 60
                                        Antworten(Mit(Of frm_SpOpt)(Sub(v)
                                                                        vglGroesse = v.lbl_pngDatGrWert.Text
+                                                                       vglJpg = v.nup_jpgQuali.Value
                                                                        v.Close()
                                                                    End Sub))
                                        f.btn_Vgl.PerformClick()
@@ -79,6 +115,8 @@ Public Class SpeichernTests
         Assert.True(offen)
         Assert.Equal(vorher, File.ReadAllBytes(Path.Combine(ziel, "bild.png")))
         Assert.NotEqual("-", vglGroesse)
+        'der Vergleich beginnt mit der JPG-Qualität des Speichern-Dialogs
+        Assert.Equal(60D, vglJpg)
         Assert.Empty(Unerwartet)
     End Sub
 End Class
@@ -92,7 +130,7 @@ Public Class MehrfachSpeichernTests
         Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
         'zweites Register mit einem Screenshot
         Screenshot(frm, neuesRegister:=True)
-        Dim dateien As List(Of String) = Nothing
+        Dim vorlage As String = Nothing
         Antworten(Mit(Of frm_Save)(Sub(f)
                                        f.tb_cboVerz.Text = ziel
                                        f.tb_btnVerzWechsel.PerformClick()
@@ -105,11 +143,17 @@ Public Class MehrfachSpeichernTests
                                                                            End Sub))
                                        f.tab_Multi.SelectedTab = f.tab_MOrder
                                        f.btn_MultiOrder.PerformClick()
-                                       f.cbo_datName.Text = "bild_{#}"
+                                       'Vorlage: Doppelklick auf "<>" fügt {#} am Cursor ein, dann die Vorlage als Dateiname
+                                       f.txt_MTempl.Text = "bild_"
+                                       f.txt_MTempl.SelectionStart = 5
+                                       Doppelklick(f.lbl_MNrEinf)
+                                       Doppelklick(f.lbl_MTempl)
+                                       vorlage = f.cbo_datName.Text
                                        f.btn_Speichern.PerformClick()
                                    End Sub))
         Ausfuehren(Sub() frm.mnu_DatSpeichAlle.PerformClick())
         Dim erste = Path.Combine(ziel, "bild_1.png"), zweite = Path.Combine(ziel, "bild_2.png")
+        Assert.Equal("bild_{#}", vorlage)
         Assert.Empty(Unerwartet)
         Using a = Image.FromFile(erste), b = Image.FromFile(zweite)
             Assert.Equal(Screen.PrimaryScreen.Bounds.Size, a.Size)
@@ -155,13 +199,24 @@ Public Class FavoritenTests
 
         frm = ProgrammStarten(ordner, bild)
         Dim liste As List(Of String) = Nothing
+        Dim frei As Boolean
         Antworten(Mit(Of frm_Save)(Sub(f)
                                        liste = f.tb_Fav.DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(m) CStr(m.Tag)).ToList
+                                       'Zuordnung "Verz. 1" entfernt: der Verzeichnisknopf ist frei
+                                       Antworten(Mit(Of frm_Fav)(Sub(fav)
+                                                                     fav.opt_Verz1.Checked = True
+                                                                     fav.opt_VerzNo.Checked = True
+                                                                     fav.btn_OK.PerformClick()
+                                                                 End Sub))
+                                       f.tb_FavVerw.PerformClick()
+                                       frei = Not f.tb_Verz1.Enabled
                                        f.btn_Abbrechen.PerformClick()
                                    End Sub))
         Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
         Beenden(frm)
         Assert.Contains(ziel, liste)
+        Assert.True(frei)
+        Assert.DoesNotContain("<Verzeichnis1>" & ziel, File.ReadAllText(Path.Combine(ordner, "JaldaVoSettings.xml")))
         Assert.Empty(Unerwartet)
     End Sub
 End Class

@@ -53,7 +53,11 @@ Public Class UpdateTests
         Dim versionDatei As String = Path.Combine(serverOrdner, "download", "version.txt")
         File.WriteAllText(Path.Combine(serverOrdner, "download", "updInfo.txt"), "Neue Version")
         File.WriteAllText(Path.Combine(serverOrdner, "download", "JaldaVo.chm"), "Hilfe")
+        File.WriteAllText(Path.Combine(serverOrdner, "download", "komp_version.txt"), "komp.zip")
+        File.WriteAllText(Path.Combine(serverOrdner, "download", "komp_updInfo.txt"), "Neue Komponenten")
+        File.WriteAllText(Path.Combine(serverOrdner, "download", "komp.zip"), "Komponente")
         Dim hilfe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JaldaVo.chm")
+        Dim komp As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "komp.zip")
         Dim port As Integer = FreierPort()
         Dim server As Process = ServerStarten(serverOrdner, port)
         'wie http_proxy=http://127.0.0.1:<Port>: die URL des Programms bleibt, der Server ist dieser Rechner
@@ -62,10 +66,18 @@ Public Class UpdateTests
         Try
             Dim neuer = StatusPruefen(frm, Sub(lokal) File.WriteAllText(versionDatei, lokal & ".1"),
                                       Sub(f)
-                                               f.chk_UpdateExe.Checked = False
+                                               'nur die Zusatzkomponenten angekreuzt: der Download läuft
+                                               For Each chk In {f.chk_UpdateZus, f.chk_UpdateExe, f.chk_UpdateHilfe, f.chk_UpdateVw}
+                                                   chk.Checked = False
+                                               Next
+                                               f.chk_UpdateZus.Checked = True
+                                               f.btn_Update.PerformClick()
+                                               f.chk_UpdateZus.Checked = False
+                                               f.chk_UpdateHilfe.Checked = True
                                                f.btn_Update.PerformClick()
                                            End Sub)
             Assert.Equal({"Update möglich", "True"}, neuer.Take(2))
+            Assert.Equal("Komponente", File.ReadAllText(komp))
             Assert.Equal("Hilfe", File.ReadAllText(hilfe))
 
             Assert.Equal({"Aktuelle Version bereits vorhanden", "False"}, StatusPruefen(frm, Sub(lokal) File.WriteAllText(versionDatei, lokal)).Take(2))
@@ -76,7 +88,9 @@ Public Class UpdateTests
             Assert.Empty(Unerwartet)
         Finally
             If Not server.HasExited Then server.Kill()
-            File.Delete(hilfe)
+            For Each datei In {hilfe, komp, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "komp_version.txt")}
+                File.Delete(datei)
+            Next
             Beenden(frm)
             WebRequest.DefaultWebProxy = Nothing
         End Try
