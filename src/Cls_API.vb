@@ -103,12 +103,12 @@ Public Class Cls_API
     WHITENESS = &HFF0062
   End Enum
   ''' <summary>
-  ''' Some names share a value, so converting a value back to a name may return any of them.
-  ''' </summary>
-  ''' <summary>
   ''' TCM_FIRST (&H1300) + 13: fragt den Reiter unter einem Punkt eines TabControls ab.
   ''' </summary>
   Public Const TCM_HITTEST As Integer = &H130D
+  ''' <summary>
+  ''' Some names share a value, so converting a value back to a name may return any of them.
+  ''' </summary>
   Public Enum ShowWindowConstants
     SW_HIDE = 0
     SW_SHOWNORMAL = 1

@@ -32,12 +32,10 @@ Partial Public Class Frm_JaldaVo
     End Enum
 
     ''' <summary>
-    ''' Status des Auswahlrahmens (objRb.Status): 0 = kein Rahmen, 1 = wird aufgezogen, 2 = erfasst.
+    ''' Status des Auswahlrahmens (objRb.Status): 2 = erfasst.
     ''' </summary>
     Private Enum AuswahlrahmenStatus As Byte
-        Keiner
-        Aufziehen
-        Erfassen
+        Erfassen = 2
     End Enum
 
     ''' <summary>

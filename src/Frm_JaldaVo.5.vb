@@ -256,7 +256,7 @@ Partial Public Class Frm_JaldaVo
         tempwert = tempwert + 1
         tempSett(tempwert) = sett.RegVorschUnten.ToString
         tempwert = tempwert + 1
-        ' Two-dimensional settings are flattened row by row: RegZuletzt takes slots 25 to 33,
+        ' Two-dimensional settings are flattened row by row: ExtProg takes slots 25 to 33,
         ' Symbolleiste_Position 53 to 67 and HotKey 79 to 98.
         tempSett(tempwert) = sett.ExtProg(0, 0).ToString
         tempwert = tempwert + 1

@@ -1,3 +1,4 @@
+Imports JaldaVo.modGlobalFunctions
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 

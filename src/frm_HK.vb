@@ -10,7 +10,7 @@ Public Class frm_HK
     Public Event HotKey(ByVal sender As Object, ByVal e As HotKeyEreignis)
 
     Protected Overrides Sub WndProc(ByRef m As Message)
-        If m.Msg = WM_HOTKEY Then RaiseEvent HotKey(Me, New HotKeyEreignis(True, m.WParam.ToInt32))
+        If m.Msg = WM_HOTKEY Then RaiseEvent HotKey(Me, New HotKeyEreignis(True))
         MyBase.WndProc(m)
     End Sub
 End Class
@@ -22,10 +22,8 @@ Public Class HotKeyEreignis
     Inherits EventArgs
 
     Public ReadOnly Erg As Boolean
-    Public ReadOnly ID As Integer
 
-    Public Sub New(ByVal erg As Boolean, ByVal id As Integer)
+    Public Sub New(ByVal erg As Boolean)
         Me.Erg = erg
-        Me.ID = id
     End Sub
 End Class

@@ -439,7 +439,7 @@ Partial Public Class frm_Save
                 Dim teile() As String = eintrag.ToString.Split("|"c)
                 If teile.Length < 3 Then Continue For
                 Dim mi As New ToolStripMenuItem(teile(1)) With {.Tag = teile(2), .ToolTipText = teile(2)}
-                AddHandler mi.Click, Sub(s, ev) VerzeichnisWechseln(CType(s, ToolStripItem).Tag.ToString)
+                AddHandler mi.Click, AddressOf Tb_FavEintrag_Click
                 tb_Fav.DropDownItems.Add(mi)
                 Select Case teile(0)
                     Case "Verz.1" : tb_Verz1.Tag = teile(2)
@@ -449,6 +449,10 @@ Partial Public Class frm_Save
             Next
         End If
         VerzKnoepfeSetzen()
+    End Sub
+
+    Private Sub Tb_FavEintrag_Click(ByVal sender As Object, ByVal e As EventArgs)
+        VerzeichnisWechseln(CType(sender, ToolStripItem).Tag.ToString)
     End Sub
 
     Private Sub Tb_FavVerw_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tb_FavVerw.Click

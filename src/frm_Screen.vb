@@ -82,8 +82,11 @@ Public Class frm_Screen
         'Aktualisieren-Timer starten, beim Schließen anhalten
         tm_Akt.Interval = _sett.AktualisierungsRate
         AddHandler tm_Akt.Tick, AddressOf tm_Akt_Tick
-        AddHandler Me.FormClosed, Sub() tm_Akt.Stop()
         tm_Akt.Start()
+    End Sub
+
+    Private Sub frm_Screen_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        tm_Akt.Stop()
     End Sub
 
     Private Sub fensterGroesse(ByVal ind As Byte)

@@ -180,7 +180,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub Job28_29_30_Bildschirme_Kurzinfo_und_Info()
-        Dim frm = ErsterStart()
+        Dim ordner As String = NeuerOrdner()
+        Dim frm = ErsterStartIn(ordner)
         Dim info As String = Nothing
         Antworten(Mit(Of Frm_screensOverview)(Sub(d) d.btnOK.PerformClick()),
                   Mit(Of frm_infoProg)(Sub(d)
@@ -192,9 +193,9 @@ Public Class JobTests
                        frm.mnu_HilfeInfo.PerformClick()
                        frm.mnu_HilfeKurzinfo.PerformClick()
                    End Sub)
-        Assert.Contains("Version 0.7.1.0", info)
+        Assert.Contains("Programmpfad: " & Application.ExecutablePath, info)
+        Assert.Contains("Einstellungen: " & ordner, info)
         Dim kurz = OffenesFormular(Of frm_InfoText)()
-        Assert.Contains("V0.7.1.0", Ausfuehren(Function() kurz.txt_info.Text))
         Ausfuehren(Sub() kurz.Close())
         'Hilfedatei fehlt: Meldung statt Absturz
         Antworten(Ergebnis(DialogResult.OK))

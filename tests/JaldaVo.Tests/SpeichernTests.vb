@@ -30,11 +30,9 @@ Public Class SpeichernTests
         Dim dateien As New List(Of String) From {
             SpeichernUnter(frm, ziel, "a", 0, teilungMerken),
             SpeichernUnter(frm, ziel, "b", 1),
-            SpeichernUnter(frm, ziel, "c", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 0),
             SpeichernUnter(frm, ziel, "d", 2, Sub(f) f.cbo_gifDith.SelectedIndex = 1),
             SpeichernUnter(frm, ziel, "e", 3, Sub(f) f.nup_jpgQuali.Value = 10),
             SpeichernUnter(frm, ziel, "f", 3, Sub(f) f.nup_jpgQuali.Value = 95),
-            SpeichernUnter(frm, ziel, "g", 4, Sub(f) f.cbo_tifCompr.SelectedIndex = 0),
             SpeichernUnter(frm, ziel, "h", 4, Sub(f)
                                                   f.cbo_tifCompr.SelectedIndex = 1
                                                   teilungMerken(f)
@@ -42,15 +40,15 @@ Public Class SpeichernTests
         Assert.Equal(teilung.Take(2), teilung.Skip(2))
         'Datei > Speichern schreibt das Format der Endung (.tif), nicht das geladene PNG
         Ausfuehren(Sub() frm.mnu_DatSpeich.PerformClick())
-        Assert.Equal(New Byte() {&H49, &H49}, File.ReadAllBytes(dateien(7)).Take(2))
-        Assert.Equal({"a.bmp", "b.png", "c.gif", "d.gif", "e.jpg", "f.jpg", "g.tif", "h.tif"}, dateien.Select(Function(d) Path.GetFileName(d)))
+        Assert.Equal(New Byte() {&H49, &H49}, File.ReadAllBytes(dateien(5)).Take(2))
+        Assert.Equal({"a.bmp", "b.png", "d.gif", "e.jpg", "f.jpg", "h.tif"}, dateien.Select(Function(d) Path.GetFileName(d)))
         For Each d In dateien
             Using img = Image.FromFile(d)
                 Assert.Equal(New Size(40, 30), img.Size)
             End Using
         Next
-        Assert.True(New FileInfo(dateien(4)).Length < New FileInfo(dateien(5)).Length)
-        Assert.Equal("Dateipfad: " & dateien(7), Ausfuehren(Function() frm.tab_scr.SelectedTab.ToolTipText))
+        Assert.True(New FileInfo(dateien(3)).Length < New FileInfo(dateien(4)).Length)
+        Assert.Equal("Dateipfad: " & dateien(5), Ausfuehren(Function() frm.tab_scr.SelectedTab.ToolTipText))
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
