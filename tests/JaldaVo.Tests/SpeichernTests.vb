@@ -4,8 +4,11 @@ Imports JaldaVo
 <Collection("Oberflaeche")>
 Public Class SpeichernTests
 
-    ''' <summary>Speichert über Speichern unter im Format des Registers idx; gibt den Dateipfad zurück.</summary>
-    Private Function SpeichernUnter(frm As Frm_JaldaVo, ziel As String, name As String, idx As Integer, Optional einstellen As Action(Of frm_Save) = Nothing) As String
+    ''' <summary>
+    ''' Speichert über Speichern unter (oder den Menüpunkt menue) im Format des Registers idx; gibt
+    ''' den Dateipfad zurück.
+    ''' </summary>
+    Private Function SpeichernUnter(frm As Frm_JaldaVo, ziel As String, name As String, idx As Integer, Optional einstellen As Action(Of frm_Save) = Nothing, Optional menue As ToolStripMenuItem = Nothing) As String
         Dim pfad As String = Nothing
         Antworten(Mit(Of frm_Save)(Sub(f)
                                        f.tb_cboVerz.Text = ziel
@@ -16,7 +19,7 @@ Public Class SpeichernTests
                                        f.btn_Speichern.PerformClick()
                                        pfad = CStr(f.cbo_datName.Tag)
                                    End Sub))
-        Ausfuehren(Sub() frm.mnu_DatSpeichUnt.PerformClick())
+        Ausfuehren(Sub() Call If(menue, frm.mnu_DatSpeichUnt).PerformClick())
         Return pfad
     End Function
 
@@ -58,15 +61,7 @@ Public Class SpeichernTests
         Dim ziel As String = NeuerOrdner()
         Dim frm = ErsterStart(BildDatei(ziel, 40, 30))
         JobTests.RahmenAufziehen(frm, 5, 5, 25, 20)
-        Antworten(Mit(Of frm_Save)(Sub(f)
-                                       f.tb_cboVerz.Text = ziel
-                                       f.tb_btnVerzWechsel.PerformClick()
-                                       f.tab_Opt.SelectedIndex = 1
-                                       f.cbo_datName.Text = "sel"
-                                       f.btn_Speichern.PerformClick()
-                                   End Sub))
-        Ausfuehren(Sub() frm.mnu_DatSpeichRhm.PerformClick())
-        Dim auswahl As Byte() = File.ReadAllBytes(Path.Combine(ziel, "sel.png"))
+        Dim auswahl As Byte() = File.ReadAllBytes(SpeichernUnter(frm, ziel, "sel", 1, menue:=frm.mnu_DatSpeichRhm))
         'Datei > Speichern schreibt die Grafik des Registers in seine eigene Datei, nicht in sel.png
         Ausfuehren(Sub() frm.mnu_DatSpeich.PerformClick())
         Beenden(frm)
