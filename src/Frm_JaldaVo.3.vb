@@ -42,7 +42,9 @@ Partial Public Class Frm_JaldaVo
                     End If
 
                     If MessageBox.Show(rmkReg, "Register löschen?", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        For Each objTab As TabPage In tab_scr.TabPages
+                        ' A copy of the pages is enumerated, so removing a page skips none (Mono
+                        ' enumerates the live collection).
+                        For Each objTab As TabPage In New ArrayList(tab_scr.TabPages)
                             If objTab.Text.StartsWith("[") Then
                                 ' The tab at regInfo index 0 is never removed. Its picture is
                                 ' cleared, hidden and shrunk to 30x30, and the tab is reset to

@@ -159,8 +159,8 @@ Public Class frm_SpOpt
     ' on every change.
     pic_ori.Image.Save(stream, encJPG, encParamsJPG)
     ' The stream stays open because an Image created by FromStream needs its stream for as long as
-    ' the image lives. Mono draws such a JPEG unscaled (zoom 1) as a white box, a Bitmap copy of it
-    ' is drawn.
+    ' the image lives. Mono draws an image loaded from a stream unscaled (zoom 1) as a white box, a
+    ' Bitmap copy of it is drawn; the BMP, PNG and TIF previews take such a copy as well.
     pic_vorJPG.Image = New Bitmap(Image.FromStream(stream))
     ' Floating division: 153600 bytes shows as 150.00.
     Dim fsz As Single = stream.Length / 1024
@@ -214,7 +214,7 @@ Public Class frm_SpOpt
     encParamsTIF.Param(1) = encParamF
     Dim stream As New IO.MemoryStream
     pic_ori.Image.Save(stream, encTIF, encParamsTIF)
-    pic_VorTIF.Image = Image.FromStream(stream)
+    pic_VorTIF.Image = New Bitmap(Image.FromStream(stream))
     Dim fsz As Single = stream.Length / 1024
     lbl_tifDatGrWert.Text = fsz.ToString("F2")
   End Sub 'TifParams_Changed
@@ -252,14 +252,14 @@ Public Class frm_SpOpt
     If (_saveAs = 1) Or (_saveAs = 0) Then
       Dim stream As New IO.MemoryStream
       pic_ori.Image.Save(stream, ImageFormat.Bmp)
-      pic_VorBMP.Image = Image.FromStream(stream)
+      pic_VorBMP.Image = New Bitmap(Image.FromStream(stream))
       fsz = stream.Length / 1024
       lbl_bmpDatGrWert.Text = fsz.ToString("F2")
     End If
     If (_saveAs = 2) Or (_saveAs = 0) Then
       Dim stream As New IO.MemoryStream
       pic_ori.Image.Save(stream, ImageFormat.Png)
-      pic_VorPNG.Image = Image.FromStream(stream)
+      pic_VorPNG.Image = New Bitmap(Image.FromStream(stream))
       fsz = stream.Length / 1024
       lbl_pngDatGrWert.Text = fsz.ToString("F2")
     End If

@@ -174,6 +174,16 @@ Public Class JobTests
         Ausfuehren(Sub() frm.mnu_DatLoeschGraf.PerformClick())
         Assert.Null(AktuelleGrafik(frm))
         Assert.Equal({"002", "1"}, Ausfuehren(Function() {frm.tab_scr.SelectedTab.Text, frm.tab_scr.SelectedIndex.ToString}))
+        'zwei nebeneinander markierte Register: die Entf-Taste löscht beide, nach Rückfrage
+        Dim mitGrafik As Integer = anzahl()
+        Screenshot(frm, neuesRegister:=True)
+        Screenshot(frm, neuesRegister:=True)
+        Antworten(Ergebnis(DialogResult.Yes))
+        Ausfuehren(Sub()
+                       frm.mnu_DatMarkAlle.PerformClick()
+                       GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.Delete)})
+                   End Sub)
+        Assert.Equal(mitGrafik, anzahl())
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
