@@ -112,7 +112,7 @@ Public Class Cls_API
   Public Enum ShowWindowConstants
     SW_HIDE = 0
     SW_SHOWNORMAL = 1
-    SW_NORMAL = 2
+    SW_NORMAL = 1
     SW_SHOWMINIMIZED = 2
     SW_SHOWMAXIMIZED = 3
     SW_MAXIMIZE = 3
