@@ -194,6 +194,7 @@ Public Class Cls_Obj
     For shift = 0 To Hoehe Step shiftZoom
       gr.DrawLine(stift, 0, shift, Breite, shift)
     Next
+    stift.Dispose()
   End Sub
   ''' <summary>
   ''' fk_art "h" draws only the horizontal line, "v" only the vertical one, and any other value
@@ -204,7 +205,7 @@ Public Class Cls_Obj
     If Dicke = 0 Then Dicke = 1
     If Farbe = Nothing Then Farbe = Color.Red
     If linArt = 0 Then linArt = DashStyle.Dash
-    Dim myPen As New System.Drawing.Pen(Farbe, Dicke)
+    Using myPen As New System.Drawing.Pen(Farbe, Dicke)
     myPen.DashStyle = linArt
     Dim w As Integer = ptR.X - ptL.X
     Dim h As Integer = ptU.Y - ptO.Y
@@ -213,6 +214,7 @@ Public Class Cls_Obj
     If fk_art = "v" Then gr.DrawLine(myPen, ptO, ptU) : Exit Sub
     gr.DrawLine(myPen, ptL, ptR)
     gr.DrawLine(myPen, ptO, ptU)
+    End Using
   End Sub
   ''' <summary>
   ''' Normalizes the two corners so a drag works in any direction. It stores the top-left corner in
@@ -227,7 +229,7 @@ Public Class Cls_Obj
     If linArt = 0 Then linArt = DashStyle.Solid
     ' RubberBox_Loeschen sets this back to 0.
     _id = 1
-    Dim myPen As New System.Drawing.Pen(Farbe, Dicke)
+    Using myPen As New System.Drawing.Pen(Farbe, Dicke)
     myPen.DashStyle = linArt
     Dim xP1 As Integer
     Dim yP1 As Integer
@@ -296,6 +298,7 @@ Public Class Cls_Obj
     ' throws.
     stbInfo = "BxH [" & ((w * 100) \ zoom).ToString & "x" & _
     ((h * 100) \ zoom).ToString & "]"
+    End Using
   End Sub
   ''' <summary>
   ''' _rbAnf is not cleared, so handles remain hit-testable until the next draw with Status 2.
@@ -344,6 +347,7 @@ Public Class Cls_Obj
         For i As Integer = 0 To 7
           gr.DrawRectangle(stift, _rbAnf(i))
         Next
+        stift.Dispose()
       Case Else
         Dim newColor = Color.FromArgb(10, col)
         Dim myBrush As New SolidBrush(newColor)
