@@ -221,11 +221,10 @@ Public Class Cls_std
     'Rückgabe: Formatkürzel: .jpg .gif .tif .bmp .png (String)
     'msdn.microsoft.com/de-de/library/4a1d93f8(v=vs.110).aspx
     Dim wieder As String = String.Empty
-    Dim iName As String = iForm.ToString
+    Dim iName As String = iForm.Guid.ToString
 
-    ' Expects "[ImageFormat: " (14 characters) followed by a 36-character GUID, and a shorter text
-    ' makes Substring throw. Upper case matches the GUIDs below.
-    iName = iName.ToUpper.Substring(14, 36)
+    ' The format GUID as a 36-character text. Upper case matches the GUIDs below.
+    iName = iName.ToUpper
     Select Case iName
       Case "B96B3CAB-0728-11D3-9D7B-0000F81EF32E" : wieder = ".bmp"  '"MemoryBMP"
       Case "B96B3CAA-0728-11D3-9D7B-0000F81EF32E" : wieder = ".bmp"  '"Bmp"
