@@ -678,8 +678,8 @@ Public Class Cls_settings
 			Set(ByVal Value As String)
 				' Only the indices are checked. The value is stored as given, and
 				' HotKeysValidieren expects "True"/"False" and a HotKeyListe label.
-				If indArt < 0 Or indArt > 3 Then Throw New ArgumentException("Die angegebene Zahl '" & Value.ToString & "' ist als Index  fuer 'indArt' nicht zulässig. Mögliche Angaben: 0 fuer 'Screen', 1 fuer 'Window', 2 fuer 'Element' und 3 fuer 'Area'")
-				If indHotKeyTeil < 0 Or indHotKeyTeil > 4 Then Throw New ArgumentException("Die angegebene Zahl '" & Value.ToString & "' ist als Index fuer 'indHotKeyTeil' nicht zulässig. Mögliche Angaben: 0 fuer Aktiv, 1 fuer 'Alt', 2 fuer 'Strg', 3 fuer 'Umsch' und 4 fuer 'HotKey'-Nr")
+				If indArt < 0 Or indArt > 3 Then Throw New ArgumentException("Die angegebene Zahl '" & indArt.ToString & "' ist als Index  fuer 'indArt' nicht zulässig. Mögliche Angaben: 0 fuer 'Screen', 1 fuer 'Window', 2 fuer 'Element' und 3 fuer 'Area'")
+				If indHotKeyTeil < 0 Or indHotKeyTeil > 4 Then Throw New ArgumentException("Die angegebene Zahl '" & indHotKeyTeil.ToString & "' ist als Index fuer 'indHotKeyTeil' nicht zulässig. Mögliche Angaben: 0 fuer Aktiv, 1 fuer 'Alt', 2 fuer 'Strg', 3 fuer 'Umsch' und 4 fuer 'HotKey'-Nr")
 
 				_hotKey(indArt, indHotKeyTeil) = Value
 			End Set
@@ -862,7 +862,7 @@ Public Class Cls_settings
 			Set(ByVal Value As String)
 				' Only the setter checks 0 to 4. The getter throws IndexOutOfRangeException
 				' outside that range and returns Nothing for entries never set.
-				If index < 0 Or index > 4 Then Throw New ArgumentOutOfRangeException("Wert für Index muss zwischen 0 und 4 einschließlich liegen")
+				If index < 0 Or index > 4 Then Throw New ArgumentOutOfRangeException("index", "Wert für Index muss zwischen 0 und 4 einschließlich liegen")
 
 				' Both Nothing and "" compare equal to "" in VB, so both become the placeholder
 				' text.
