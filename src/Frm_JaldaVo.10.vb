@@ -41,10 +41,12 @@ Partial Public Class Frm_JaldaVo
         ' rather than the one shown. GDI+ needs the stream kept open while a bitmap read from it
         ' is in use. Bitmap.Clone throws if objRB2 reaches outside the bitmap, so the rectangle
         ' must lie within it by the next step.
-        Dim picAusschn As Bitmap = Bitmap.FromStream(ms)
+        Dim picVoll As Bitmap = Bitmap.FromStream(ms)
         'Grafik im Picturebox ausschneiden!
         'Zuerst Stream dim-en und die Größe bestimmen!
-        picAusschn = picAusschn.Clone(objRB2, System.Drawing.Imaging.PixelFormat.DontCare)
+        Dim picAusschn As Bitmap = picVoll.Clone(objRB2, System.Drawing.Imaging.PixelFormat.DontCare)
+        picVoll.Dispose()
+        ms.Dispose()
         'hier Ausschnitt behandeln!
         '#######################################################
         'Ausschnitt fertig in picAusschn
@@ -95,10 +97,12 @@ Partial Public Class Frm_JaldaVo
             'Den Grafikinhalt in eine Variable speichern
             Dim ms As New MemoryStream()
             aktPic.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
-            Dim picAusschn As Bitmap = Bitmap.FromStream(ms)
+            Dim picVoll As Bitmap = Bitmap.FromStream(ms)
             'Grafik im Picturebox ausschneiden!
             'Zuerst Stream dim-en und die Größe bestimmen!
-            picAusschn = picAusschn.Clone(objRB2, System.Drawing.Imaging.PixelFormat.DontCare)
+            Dim picAusschn As Bitmap = picVoll.Clone(objRB2, System.Drawing.Imaging.PixelFormat.DontCare)
+            picVoll.Dispose()
+            ms.Dispose()
             'Neues Tab anlegen und Bild einsetzen!
             tab_scr.SelectedIndex = (tab_scr.TabCount - 1)
             ' This path stores no undo entry, and it passes the zoom text where the other paths
@@ -701,7 +705,11 @@ Partial Public Class Frm_JaldaVo
                 gR.ReleaseHdc(pointHDcLu)
                 ' Only the top-left xxx by yyy block of picLu holds used pixels; it is stretched
                 ' over the whole magnifier box.
-                pic_zoom.CreateGraphics.DrawImage(picLu, New Rectangle(0, 0, pbW, pbH), New Rectangle(0, 0, xxx, yyy), GraphicsUnit.Pixel)
+                Dim gZoom As Graphics = pic_zoom.CreateGraphics
+                gZoom.DrawImage(picLu, New Rectangle(0, 0, pbW, pbH), New Rectangle(0, 0, xxx, yyy), GraphicsUnit.Pixel)
+                gZoom.Dispose()
+                gR.Dispose()
+                picLu.Dispose()
             End If
             ' The coordinates are shown in image pixels, e.g. X=150 at zoom 200 shows 75.
             stb_Allg.Text = "Cursorposition: x=" & (X * 100) \ (intZoom) & " / y=" & (Y * 100) \ (intZoom)
