@@ -352,7 +352,7 @@ Partial Public Class Frm_JaldaVo
             Dim aktRegText As String = aktReg.Text
             If aktRegText.StartsWith("[") Then
                 If aktRegText.EndsWith("*") Then
-                    aktRegText = aktRegText.Substring(0, 3)
+                    aktRegText = aktRegText.Substring(0, aktRegText.Length - 1)
                 End If
                 frm_Info.Text = "Informationen zu Grafik in Register '" & aktRegText & "'"
                 ' The regInfo row for the active tab is looked up here and passed along with the
@@ -371,6 +371,7 @@ Partial Public Class Frm_JaldaVo
         frm_Info.txt_info.BackColor = Color.White
 
         frm_Info.ShowDialog()
+        frm_Info.Dispose()
     End Sub
 #End Region
 
@@ -412,6 +413,7 @@ Partial Public Class Frm_JaldaVo
                     listUndoDat2.AddRange(ofd_UndoDateien.FileNames)
                     drUndoDat = Windows.Forms.DialogResult.Yes
                 End If
+                ofd_UndoDateien.Dispose()
             ElseIf drUndoDat = Windows.Forms.DialogResult.Yes Then
                 ' Yes reads the directory again, so the files opened can differ from the count
                 ' shown in the question.
@@ -473,6 +475,7 @@ Partial Public Class Frm_JaldaVo
         End If
 
         FrmOpt_Referenz = Nothing
+        frmOpt.Dispose()
     End Sub
 
     ''' <summary>
