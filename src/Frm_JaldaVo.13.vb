@@ -133,18 +133,17 @@ Partial Public Class Frm_JaldaVo
         Dim nr As Int32 = tab_scr.SelectedIndex 'Nummer des aktuell gewählten Registers
         Dim regBez As String
 
-        ' When the menu was opened on a preview, the flag is consumed here and nr is redirected to
-        ' that tab, so the labels and checks below refer to the clicked tab rather than the
-        ' selected one.
+        ' When the menu was opened on a preview, the flag stays set until the menu has closed and
+        ' nr is redirected to that tab, so the labels and checks below refer to the clicked tab
+        ' rather than the selected one.
         If kontextMenue Then        'Kontext-Menü zur Bildschirmausgabe
             'Check ob zugewiesenes Register das aktuelle Register ist
             If nr = aktRegVorschau Then
                 cnm_Wechsel.Enabled = False
             End If
             nurControls = False
-            kontextMenue = False
             'aktive Controls freigeben
-            cnm_Wechsel.Enabled = True
+            cnm_Wechsel.Enabled = (nr <> aktRegVorschau)
             'Check ob zugewiesenes Register markiert werden kann
             If nr = aktRegVorschau Then        'aktuelles Register angeklickt
                 ' The current tab's own mark cannot be removed from this menu; for other tabs, the
@@ -230,6 +229,11 @@ Partial Public Class Frm_JaldaVo
                 End If
             End If
         End If
+    End Sub
+
+    Private Sub Cnm_Reg_Closed(ByVal sender As Object, ByVal e As ToolStripDropDownClosedEventArgs) Handles cnm_Reg.Closed
+        'Flag erst nach Abarbeitung der Klick-Ereignisse zurücksetzen
+        BeginInvoke(New MethodInvoker(Sub() kontextMenue = False))
     End Sub
 
     Private Sub Cnm_Wechsel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cnm_Wechsel.Click
@@ -318,9 +322,9 @@ Partial Public Class Frm_JaldaVo
                 Else
                     'Bestätigung falls Grafik vorhanden ist
                     Dim txt_msg As String = "Aktuelles Register '" & regBez & "' löschen?"
-                    ' A text ending in "*]" is a marked tab with an unsaved image, which gets the
+                    ' A text ending in "*]" or "*" is a tab with an unsaved image, which gets the
                     ' stronger warning.
-                    If regPic.Text.EndsWith("*]") Then _
+                    If regPic.Text.EndsWith("*]") Or regPic.Text.EndsWith("*") Then _
                         txt_msg = "Aktuelles Register '" & regBez & "' mit noch nicht" & vbCrLf & "gespeicherter Grafik löschen?"
 
                     Dim msgbRes As DialogResult
@@ -505,6 +509,9 @@ Partial Public Class Frm_JaldaVo
                     RemoveHandler lo.MouseHover, AddressOf Cnm_Redo_MouseHover
                     RemoveHandler lo.Click, AddressOf Cnm_Redo_ItemClicked
                     .Items.RemoveAt(ri)
+                    Dim redoInfo As Cls_undo = redo(ri)
+                    If redoInfo.PfadTempUndo IsNot Nothing AndAlso IO.File.Exists(redoInfo.PfadTempUndo) Then IO.File.Delete(redoInfo.PfadTempUndo)
+                    If redoInfo.PfadTempRedo IsNot Nothing AndAlso IO.File.Exists(redoInfo.PfadTempRedo) Then IO.File.Delete(redoInfo.PfadTempRedo)
                     redo.RemoveAt(ri)
                 End With
             Next
@@ -621,10 +628,10 @@ Partial Public Class Frm_JaldaVo
         regNr = sett.UndoAnzahl - 1  'letzten zulässigen Eintrag ermitteln
         If undoAnz > regNr Then
             With cnm_Undo
-                Dim lo As ToolStripMenuItem = .Items(regNr)
+                Dim lo As ToolStripMenuItem = .Items(undoAnz)
                 RemoveHandler lo.MouseHover, AddressOf Cnm_Undo_MouseHover
                 RemoveHandler lo.Click, AddressOf Cnm_Undo_ItemClicked
-                Dim regInfoTmp As Cls_undo = undo(regNr)
+                Dim regInfoTmp As Cls_undo = undo(undoAnz)
 
                 'Entfernung der temp. Dateien
                 If regInfoTmp.PfadTempUndo IsNot Nothing Then
@@ -636,7 +643,7 @@ Partial Public Class Frm_JaldaVo
                     If IO.File.Exists(regInfoTmp.PfadTempRedo) Then IO.File.Delete(regInfoTmp.PfadTempRedo)
                 End If
 
-                undo.RemoveAt(regNr)
+                undo.RemoveAt(undoAnz)
                 .Items.Remove(lo)
             End With
         End If

@@ -97,6 +97,8 @@ Public Class JobTests
         Ausfuehren(Sub() frm.mnu_DatNeuReg.PerformClick())
         Ablegen(frm, BildDatei(ordner, 40, 30, "zwei.png"))
         Assert.Equal("[001]", Ausfuehren(Function() frm.tab_scr.SelectedTab.Text))
+        Dim feld = Function(name As String) GetType(Frm_JaldaVo).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
+        CType(feld("sett"), Cls_settings).UndoAnzahl = 2
         Antworten(Mit(Of frm_grafBearb)(Sub(d)
                                             d.tab_Ausw.SelectedTab = d.tab_rot
                                             d.opt_rot090.Checked = True
@@ -114,10 +116,14 @@ Public Class JobTests
                                         End Sub))
         Ausfuehren(Sub() frm.mnu_GrafSkal.PerformClick())
         Assert.Equal(New Size(60, 80), AktuelleGrafik(frm).Size)
+        'bei höchstens zwei Einträgen fallen die ältesten heraus, Drehen bleibt
+        Assert.Equal({"skaliert", "rotiert"}, Ausfuehren(Function() frm.cnm_Undo.Items.Cast(Of ToolStripItem).Select(Function(x) x.Text.Split(" "c)(4)).ToArray))
         Ausfuehren(Sub() frm.mnu_BearbRueckgaengig.PerformClick())
         Assert.Equal(New Size(30, 40), AktuelleGrafik(frm).Size)
         Ausfuehren(Sub() frm.mnu_BearbWiederholen.PerformClick())
         Assert.Equal(New Size(60, 80), AktuelleGrafik(frm).Size)
+        'nach Wiederholen bleibt die Datei des Registers, nicht die temporäre Redo-Datei
+        Assert.Equal(Path.Combine(ordner, "zwei.png"), CType(feld("regInfo"), String(,))(3, 1))
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
