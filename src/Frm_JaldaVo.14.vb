@@ -38,8 +38,8 @@ Partial Public Class Frm_JaldaVo
             Select Case undoID
                 Case 0              'Neues Register angelegt
                     Dim ind As Integer = tab_scr.TabPages.Count
-                    ' Elementkennung must hold a tab number, otherwise CType throws. Exit Sub
-                    ' skips the cleanup below, so no undo entry is removed in this call.
+                    ' Elementkennung must hold a tab number, otherwise CType throws. If the tab
+                    ' cannot be created, the loop stops and only earlier entries are moved to redo.
                     If NeuesRegister(ind, CType(srcName, Integer)) Then
                         tab = tab_scr.TabPages.Item(RegisterIndex_aus_Bez(srcName))
                         ' The current image has to be saved before the undo file is read, because
@@ -54,7 +54,8 @@ Partial Public Class Frm_JaldaVo
                         regInfo(4, index) = "100%"
                         Tab_scr_SelectedIndexChanged(tab, Nothing)
                     Else
-                        Exit Sub
+                        itemNr = i - 1
+                        Exit For
                     End If
                 Case 1, 2, 3, 5, 7, 9, 11, 13, 15, 17        'geeignete Grafikinstanzen (1-3,5,7,9,11,13,15,17)
                     tab = tab_scr.TabPages.Item(RegisterIndex_aus_Bez(srcName))
@@ -80,7 +81,12 @@ Partial Public Class Frm_JaldaVo
                     Tab_scr_SelectedIndexChanged(tab, Nothing)
                 Case 4, 6, 8, 10, 12, 14, 16, 18     'Register löschen (4, 6, 8, 10, 12, 14, 16, 18)
                     tab = tab_scr.TabPages.Item(RegisterIndex_aus_Bez(srcName))
+                    Me.tab_scr.SelectedTab = tab
                     ok(i) = Redo_Datei_speichern(redoPfad, tab)    'Datei mit aktuellen aktPic.Image für späteres Redo übernehmen
+                    If Not ok(i) AndAlso aktPic.Image IsNot Nothing Then
+                        itemNr = i - 1
+                        Exit For
+                    End If
                     tab_scr.TabPages.Remove(tab)
             End Select
 
@@ -238,6 +244,7 @@ Partial Public Class Frm_JaldaVo
 
             img.Save(pfadStr)
             pfad = pfadStr
+            Return True
         Catch ex As Exception
             MessageBox.Show("Problem beim Speichern der temporären" & vl & "Datei zur Wiederherstellung über Redo" & vl2 & "Originalfehlermeldung:" & _
             vl & ex.Message, "Problem", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -339,8 +346,7 @@ Partial Public Class Frm_JaldaVo
                     End If
                     regInfo(1, index) = grafStat
                     regInfo(2, index) = regStat
-                    ' Unlike undo, the path column here receives the temp redo path, not PfadOri.
-                    regInfo(3, index) = redoPfad
+                    regInfo(3, index) = regPfad
                     regInfo(4, index) = "100%"
                     Tab_scr_SelectedIndexChanged(tab, Nothing)
                 Case 4, 6, 8, 10, 12, 14, 16, 18     'Register löschen (4, 6, 8, 10, 12, 14, 16, 18)
@@ -366,7 +372,8 @@ Partial Public Class Frm_JaldaVo
                         regInfo(4, index) = "100%"
                         Tab_scr_SelectedIndexChanged(tab, Nothing)
                     Else
-                        Exit Sub
+                        itemNr = i - 1
+                        Exit For
                     End If
             End Select
 
@@ -379,12 +386,13 @@ Partial Public Class Frm_JaldaVo
 
         '**Bereinigung: Undo-Einträge, die über die max. Eintragsanzahl hinausgehen, entfernen**
         For i As Integer = Me.cnm_Undo.Items.Count - 1 To 0 Step -1
-            If i > maxUndo Then
+            If i >= maxUndo Then
                 Dim mnu_undo As ToolStripMenuItem = CType(Me.cnm_Undo.Items(i), ToolStripMenuItem)
                 RemoveHandler mnu_undo.MouseHover, AddressOf Cnm_Undo_MouseHover
                 RemoveHandler mnu_undo.Click, AddressOf Cnm_Undo_ItemClicked
 
                 Me.cnm_Undo.Items.RemoveAt(i)
+                Me.undo.RemoveAt(i)
             End If
         Next
         '**Bereinigung: Tags neu setzen**
@@ -497,6 +505,7 @@ Partial Public Class Frm_JaldaVo
             Menue_Toolbar_GrafikSteuerung(Nothing)
             GrafikUebernahmeNachBearbeitung = True
         End If
+        dlg.Dispose()
     End Function
 
     ''' <summary>
