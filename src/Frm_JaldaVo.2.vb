@@ -158,7 +158,7 @@ Partial Public Class Frm_JaldaVo
                 sbBat = sbBat & ":NoReplace" & vbNewLine
                 ' As its last step, the batch deletes its own file.
                 sbBat = sbBat & "DEL """ _
-                & batDatei _
+                & Path.GetFullPath(batDatei) _
                 & """/F" & vbNewLine
                 sbBat = sbBat & "popd"
                 Dim bytFreeFile As Int32
@@ -205,7 +205,9 @@ Partial Public Class Frm_JaldaVo
                         Try
                             ' The file list is read only to prove the directory can be accessed;
                             ' the result is not used. Failure ends the program.
-                            Dim files() As System.IO.FileInfo = (New DirectoryInfo(s)).GetFiles
+                            If dinfo.Exists Then
+                                Dim files() As System.IO.FileInfo = (New DirectoryInfo(s)).GetFiles
+                            End If
                         Catch ex As Exception
                             strInfo = "Kommandozeilenargument" _
                             & vl & "'" & s & "'" _
@@ -544,7 +546,10 @@ Partial Public Class Frm_JaldaVo
 
         ' DpiX is stored as a whole number and divided by the 96 dpi base. Example: 120 dpi gives
         ' 1.25, and 144 dpi gives 1.5.
-        Dim fX As Int32 = Me.CreateGraphics().DpiX
+        Dim fX As Int32
+        Using g As Graphics = Me.CreateGraphics()
+            fX = g.DpiX
+        End Using
         screenRes = fX / 96
 
         OptionenAnwenden()
