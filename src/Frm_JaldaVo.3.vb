@@ -65,6 +65,9 @@ Partial Public Class Frm_JaldaVo
                                     Menue_Toolbar_GrafikSteuerung(Nothing)
                                 Else
                                     tab_scr.TabPages.Remove(objTab)
+                                    Dim rmkPicDel As PixelBox = CType(CType(objTab.Controls(0), Panel).Controls(0), PixelBox)
+                                    If rmkPicDel.Image IsNot Nothing Then rmkPicDel.Image.Dispose()
+                                    objTab.Dispose()
                                 End If
                             End If
                         Next
@@ -84,8 +87,8 @@ Partial Public Class Frm_JaldaVo
                 Dim maxDX As Integer = aktPic.Width - 3
                 Dim maxDY As Integer = aktPic.Height - 3
                 ' Without frame lines the limits are one pixel wider. For a 100 px high picture
-                ' with lines, up stops once rbPos.Y reaches 0 and down stops once mP.Y reaches 98.
-                ' Without lines the stops are -1 and 99.
+                ' with lines, up stops once rbPos.Y reaches 1 and down stops once mP.Y reaches 98.
+                ' Without lines the stops are 0 and 99.
                 If boolRbOhneLinien Then
                     mindest = 0
                     maxDX = aktPic.Width - 2
@@ -94,7 +97,7 @@ Partial Public Class Frm_JaldaVo
                 If e.KeyCode = Keys.Up Then
                     ' Start (rbPos) and end (mP) move by the same pixel, so the selection is
                     ' shifted, not resized. Nudging only works on a finished rubber band.
-                    If objRb.Status = Cls_Obj.PicMode.RUBBEREND AndAlso rbPos.Y >= mindest Then
+                    If objRb.Status = Cls_Obj.PicMode.RUBBEREND AndAlso rbPos.Y > mindest Then
                         rbPos.Y -= 1
                         mP.Y -= 1
                         AnzeigeAktualisieren()
@@ -106,7 +109,7 @@ Partial Public Class Frm_JaldaVo
                         AnzeigeAktualisieren()
                     End If
                 ElseIf e.KeyCode = Keys.Left Then
-                    If objRb.Status = Cls_Obj.PicMode.RUBBEREND AndAlso rbPos.X >= mindest Then
+                    If objRb.Status = Cls_Obj.PicMode.RUBBEREND AndAlso rbPos.X > mindest Then
                         rbPos.X -= 1
                         mP.X -= 1
                         AnzeigeAktualisieren()
@@ -244,8 +247,10 @@ Partial Public Class Frm_JaldaVo
                     End If
                 End If
             Catch ex As Exception
+                tmClp.Enabled = False
                 MessageBox.Show("Problem bei der Statusabfrage der Zwischenablage" & vl2 & _
                                 "Originalfehlermeldung:" & vl & ex.Message, "Problem", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                tmClp.Enabled = Me.Visible
             End Try
         End If
     End Sub
