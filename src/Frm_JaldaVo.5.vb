@@ -185,9 +185,10 @@ Partial Public Class Frm_JaldaVo
             sett.FensterProg_Hoehe = Me.Height
         End If
         ' Negative coordinates are stored as 0. Windows places a minimised window at about -32000
-        ' for Top and Left, so such a window is saved at 0,0.
-        If Me.Top < 0 Then sett.FensterProgPosition_Oben = 0 Else sett.FensterProgPosition_Oben = Me.Top
-        If Me.Left < 0 Then sett.FensterProgPosition_Links = 0 Else sett.FensterProgPosition_Links = Me.Left
+        ' for Top and Left, so such a window stores its normal position from RestoreBounds.
+        Dim pos As System.Drawing.Rectangle = If(Me.WindowState = FormWindowState.Minimized, Me.RestoreBounds, Me.Bounds)
+        If pos.Top < 0 Then sett.FensterProgPosition_Oben = 0 Else sett.FensterProgPosition_Oben = pos.Top
+        If pos.Left < 0 Then sett.FensterProgPosition_Links = 0 Else sett.FensterProgPosition_Links = pos.Left
 
         ' Only Left is corrected on the live form. A negative Top is stored as 0, but the form
         ' itself stays where it is.
