@@ -693,12 +693,12 @@ Partial Public Class Frm_JaldaVo
             j = j + 1
             If sett.RissLinieFarbe.ToArgb.ToString <> tempSett(j) Then
                 i = i + 1
-                aend.AppendLine(i.ToString & ": Farbe der Risslinie geändert von '" & tempSett(j) & "' in '" & sett.RissLinieFarbe.ToString & "'")
+                aend.AppendLine(i.ToString & ": Farbe der Risslinie geändert von '" & tempSett(j) & "' in '" & sett.RissLinieFarbe.ToArgb.ToString & "'")
             End If
             j = j + 1
             If sett.RissLinieFuell.ToArgb.ToString <> tempSett(j) Then
                 i = i + 1
-                aend.AppendLine(i.ToString & ": Fuellfarbe des Bereichs zwischen Risslinien geändert von '" & tempSett(j) & "' in '" & sett.RissLinieFuell.ToString & "'")
+                aend.AppendLine(i.ToString & ": Fuellfarbe des Bereichs zwischen Risslinien geändert von '" & tempSett(j) & "' in '" & sett.RissLinieFuell.ToArgb.ToString & "'")
             End If
         End If
 
