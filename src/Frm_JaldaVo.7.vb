@@ -174,7 +174,7 @@ Partial Public Class Frm_JaldaVo
         ' 2. Sonstige Statusauslöser (im aktuell angeklickten und nicht im immer noch aktiven Register, s.o.)
         regInfo(4, indGo) = tb_ScrZoomWert.Text           ' aktuelle Zoomstufe dem OH.RG zuordnen
         Dim spTxtReg As String = String.Empty           ' allg. Variable definieren
-        aktReg = tab_scr.SelectedTab                   ' neues dropZiel festlegen
+        aktReg = e.TabPage                             ' neues dropZiel festlegen
         Dim indStay As Int32 = RegInfoIndex_Ermitteln(aktReg)       ' aktuellen Register-Index ermitteln
 
         ' 2 a: [Neues registerObjekt bzw. Schließen wird durch Anklicken eines TabControls bewirkt]
@@ -275,6 +275,7 @@ Partial Public Class Frm_JaldaVo
         If objRb.Status = 2 Then
             ' es handelt sich um kein reines Öffnen/Schließen von Registern
             ' deshalb: Prüfen ob es sich um Einzel- oder Mehrfachdropziel handelt
+            If spTxtReg.StartsWith("[") Then spTxtReg = spTxtReg.Substring(1, spTxtReg.Length - 2)
             If spTxtReg.EndsWith("*") Then spTxtReg = spTxtReg.Substring(0, 3)  ' falls Register auf undo Bezug nimmt
             ' The frame moves to this label and its status drops to 0, so saving a frame region
             ' stays off until Status is 2 again.
@@ -534,6 +535,8 @@ Partial Public Class Frm_JaldaVo
             If MessageBox.Show(mesg, "Markierte Grafiken speichern?", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
+            Call Mnu_DatSpeichUnterAls_Click(mnu_DatSpeichUnt, Nothing)
+            Exit Sub
         End If
 
         ' Grafiken in einem markierten Rahmen werden "gleichzeitig" behandelt
@@ -593,9 +596,9 @@ Partial Public Class Frm_JaldaVo
     Private Sub Mnu_DatSpeichUnterAls_Click(sender As Object, e As EventArgs) Handles mnu_DatSpeichUnt.Click, tb_DatSpeichUnt.Click, cnm_SpUnter.Click
         Dim abtrCom As Boolean = Mehrfachmarkierung_vorhanden()
         If Not aktPic Is Nothing Then
-            ' The list is filled only by Tb_DatSpeichAlle. While it is empty this command does
-            ' nothing.
-            If regArrSaveImg.Count = 0 Then Exit Sub
+            ' The list is filled only by Tb_DatSpeichAlle. While it is empty the current image
+            ' is used.
+            If regArrSaveImg.Count = 0 AndAlso aktPic.Image Is Nothing Then Exit Sub
             Dim savBmp As Bitmap = Nothing
             Dim zeichRhm As New Rectangle(0, 0, 0, 0)
             Dim dtPfad As String = sett.StandardVerzeichnis
@@ -615,7 +618,7 @@ Partial Public Class Frm_JaldaVo
                 '--------------------------------
                 'savBmp bestimmen: ein Bild (Register) oder erstes der gesammelten Bilder (Reihenfolge wie in Sub Tb_DatSpeichAlle festgelegt)
                 '--------------------------------
-                If Not aktReg.Text.StartsWith("[") Then
+                If Not aktReg.Text.StartsWith("[") AndAlso regArrSaveImg.Count > 0 Then
                     savBmp = regArrSaveImg(0)
                 Else
                     savBmp = aktPic.Image
@@ -710,6 +713,7 @@ Partial Public Class Frm_JaldaVo
                     ' cloning never touches the displayed image. Bitmap.Clone throws when the
                     ' rectangle lies outside the image, which ends in the Catch.
                     aktPic.Image.Save(arrPicInh, ImageFormat.Bmp)
+                    arrPicInh.Position = 0
                     savBmp = Bitmap.FromStream(arrPicInh)
                     savBmp = savBmp.Clone(zeichRhm, PixelFormat.DontCare)
                 Catch ex As Exception

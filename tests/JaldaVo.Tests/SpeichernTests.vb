@@ -153,6 +153,11 @@ Public Class MehrfachSpeichernTests
             Assert.Equal(New Size(40, 30), b.Size)
         End Using
         Assert.Equal({"Dateipfad: " & zweite, "Dateipfad: " & erste}, Ausfuehren(Function() {frm.tab_scr.TabPages(0).ToolTipText, frm.tab_scr.TabPages(1).ToolTipText}))
+        'Speichern mit beiden Registern markiert führt nach OK in den Speichern-unter-Dialog
+        Ausfuehren(Sub() frm.mnu_DatMarkAlle.PerformClick())
+        Antworten(Ergebnis(DialogResult.OK), Mit(Of frm_Save)(Sub(f) f.btn_Abbrechen.PerformClick()))
+        Ausfuehren(Sub() frm.mnu_DatSpeich.PerformClick())
+        Assert.Equal(0, OffeneAntworten)
         Beenden(frm)
     End Sub
 End Class
