@@ -289,9 +289,9 @@ Partial Public Class Frm_JaldaVo
         Dim wert As Integer = intZoom
         Dim strWert As String = tb_ScrZoomWert.Text
         If strWert.EndsWith("%") Then strWert = strWert.Substring(0, strWert.Length - 1)
-        ' On a failed parse TryParse writes 0 into wert, so intZoom does not survive as the value.
+        ' On a failed parse TryParse writes 0 into wert, so intZoom is set again as the value.
         ' A result under 5 is raised to 5 below.
-        Int16.TryParse(strWert, wert)
+        If Int16.TryParse(strWert, wert) = False Then wert = intZoom
 
         Select Case sender.name.ToString
             Case "tb_ScrZoomMinus" : wert -= 5
@@ -607,5 +607,6 @@ Partial Public Class Frm_JaldaVo
             sett.RissLinieFuell = frm_Risszeichen.lbl_FarbeBereichBsp.BackColor
             sett.RissEinstSpeichern = frm_Risszeichen.chk_EinstSpeichern.Checked
         End If
+        frm_Risszeichen.Dispose()
     End Sub
 End Class
