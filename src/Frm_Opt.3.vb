@@ -429,11 +429,11 @@ Partial Public Class Frm_Opt
         strAlt = "False"   'Nur als Schreibweise unterscheidbar, keine Wertigkeit der Einstellung
       End If
 
-      ' Text must match intSTRG, which stays 0 in this loop.
-      strSTRG = "False"     'Dient hier nur als Text 
-      ' Shift steps 0 and 4 so it can be ORed in directly as the Shift bit. STRG stays 0, so
-      ' intMod only takes 0, 1 (Alt), 4 (Shift) and 5 (Alt + Shift). Combinations with STRG are
-      ' never probed here.
+      For intSTRG = 0 To 1
+      ' Text must match intSTRG.
+      If intSTRG = 1 Then strSTRG = "True" Else strSTRG = "False" 'Dient hier nur als Text
+      ' Shift steps 0 and 4 so it can be ORed in directly as the Shift bit, so intMod takes all
+      ' eight sets of Alt (1), STRG (2) and Shift (4).
       For intUMSCH = 0 To 4 Step 4
         'Auflisten unbrauchbare False-Definitionen -- True-Schreibweise voranstellen
         If intUMSCH = 4 Then
@@ -527,6 +527,8 @@ Partial Public Class Frm_Opt
 
       Next
 
+      Next
+
     Next
 
   End Sub
@@ -586,7 +588,7 @@ Partial Public Class Frm_Opt
       ' is "ALT + UMSCH + Escape". An entry shorter than the flags plus five characters makes
       ' Substring throw.
       Dim strTaste As String = strUmschTaste.Substring(i + 5)
-      If strTaste = "00 - KEINE" Then
+      If strTaste = "KEINE" Then
         'Keine Taste  --> Anzeige nur, wenn über True/False eingeschränkt
 
         If strAlt.Length > 0 Then
