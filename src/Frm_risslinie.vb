@@ -158,10 +158,8 @@ Public Class frm_risslinie
                     If bsOben.Width <> 0 Then
                         ' Both halves are cut from bmpOri. The gap between them is filled and
                         ' outlined according to the selected style.
-                        Dim bmpOben As New Bitmap(bsOben.Width, bmpOri.Height)
-                        Dim bmpUnten As New Bitmap(bsUnten.Width, bmpOri.Height)
-                        bmpOben = bmpOri.Clone(bsOben, PixelFormat.DontCare)
-                        bmpUnten = bmpOri.Clone(bsUnten, PixelFormat.DontCare)
+                        Dim bmpOben As Bitmap = bmpOri.Clone(bsOben, PixelFormat.DontCare)
+                        Dim bmpUnten As Bitmap = bmpOri.Clone(bsUnten, PixelFormat.DontCare)
 
                         ' create new image
                         bmpOut = New Bitmap(bsOben.Width + bsUnten.Width + bdWi, bmpOri.Height)
@@ -169,6 +167,8 @@ Public Class frm_risslinie
                         Dim g As Graphics = Graphics.FromImage(bmpOut)
                         g.DrawImage(bmpOben, New Point(0, 0))
                         g.DrawImage(bmpUnten, New Point(bsOben.Width + bdWi, 0))
+                        bmpOben.Dispose()
+                        bmpUnten.Dispose()
 
                         'Die Linie einzeichnen
                         Dim kDick As Integer = Convert.ToInt32(nup_LinieDicke.Value)
@@ -183,6 +183,7 @@ Public Class frm_risslinie
                                 Dim kp4 As New Point(bsOben.Width + bdWi, -kDick)
                                 Dim kBereich As New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                 g.FillRectangle(kBereich, kp1.X, kp1.Y, kp4.X - kp1.X, kp2.Y - kp1.Y)
+                                kBereich.Dispose()
 
                             Case "Durchgehende Linie", "Gestrichelte Linie", "Gepunktete Linie", "Strichpunktierte Linie"
                                 Select Case lst_RissAuswahl.SelectedItem
@@ -210,6 +211,7 @@ Public Class frm_risslinie
                                     ' stroked edges near the gap. Example: thickness 3 and gap 8
                                     ' at x = 30 give fl = 1 and edges at x = 31 and x = 36.
                                     g.DrawRectangle(kPen, kp1.X + fl, kp1.Y, kp4.X - kp1.X - dk, kp2.Y - kp1.Y)
+                                    kBereich.Dispose()
                                 End If
 
                             Case "Gezackte Linie"
@@ -251,6 +253,7 @@ Public Class frm_risslinie
                                     Dim kBereich As New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                     g.FillPath(kBereich, kGrPfad)
                                     g.DrawPath(kPen, kGrPfad)
+                                    kBereich.Dispose()
                                 End If
                                 kGrPfad.Dispose()
 
@@ -287,9 +290,11 @@ Public Class frm_risslinie
                                     Dim kBereich As New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                     g.FillPath(kBereich, kGrPfad)
                                     g.DrawPath(kPen, kGrPfad)
+                                    kBereich.Dispose()
                                 End If
                                 kGrPfad.Dispose()
                         End Select
+                        kPen.Dispose()
 
                         'Das Bild für die Vorschau zuweisen
                         b = bmpOut
@@ -339,17 +344,17 @@ Public Class frm_risslinie
                     If bsUnten.Width < 0 Then bsUnten.Width = 0
                     If bsUnten.Height < 0 Then bsUnten.Height = 0
                     If bsOben.Height <> 0 Then
-                        Dim bmpOben As New Bitmap(bmpOri.Width, bsOben.Height)
-                        Dim bmpUnten As New Bitmap(bmpOri.Width, bsUnten.Height)
-                        bmpOben = bmpOri.Clone(bsOben, PixelFormat.DontCare)
-                        bmpUnten = bmpOri.Clone(bsUnten, PixelFormat.DontCare)
+                        Dim bmpOben As Bitmap = bmpOri.Clone(bsOben, PixelFormat.DontCare)
+                        Dim bmpUnten As Bitmap = bmpOri.Clone(bsUnten, PixelFormat.DontCare)
 
                         ' create new image
                         bmpOut = New Bitmap(bmpOri.Width, bsOben.Height + bsUnten.Height + bdWi)
                         ' set up the Graphics object
                         Dim g As Graphics = Graphics.FromImage(bmpOut)
                         g.DrawImage(bmpOben, New Point(0, 0))
+                        bmpOben.Dispose()
                         g.DrawImage(bmpUnten, New Point(0, bsOben.Height + bdWi))
+                        bmpUnten.Dispose()
 
                         'Die Linie einzeichnen
                         Dim kDick As Integer = Convert.ToInt32(nup_LinieDicke.Value)
@@ -364,6 +369,7 @@ Public Class frm_risslinie
                                 Dim kp4 As New Point(-kDick, bsOben.Height + bdWi)
                                 Dim kBereich As New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                 g.FillRectangle(kBereich, kp1.X, kp1.Y, kp2.X - kp1.X, kp4.Y - kp1.Y)
+                                kBereich.Dispose()
 
                             Case "Durchgehende Linie", "Gestrichelte Linie", "Gepunktete Linie", "Strichpunktierte Linie"
                                 Select Case lst_RissAuswahl.SelectedItem
@@ -390,6 +396,7 @@ Public Class frm_risslinie
                                     ' The band's left and right ends lie kDick pixels outside the
                                     ' image, so only the two long edges show.
                                     g.DrawRectangle(kPen, kp1.X, kp1.Y + fl, kp2.X - kp1.X, kp4.Y - kp1.Y - dk)
+                                    kBereich.Dispose()
                                 End If
 
                             Case "Gezackte Linie"
@@ -423,6 +430,7 @@ Public Class frm_risslinie
                                     kBereich = New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                     g.FillPath(kBereich, kGrZac)
                                     g.DrawPath(kPen, kGrZac)
+                                    kBereich.Dispose()
                                 End If
                                 kGrZac.Dispose()
 
@@ -455,9 +463,11 @@ Public Class frm_risslinie
                                     kBereich = New SolidBrush(lbl_FarbeBereichBsp.BackColor)
                                     g.FillPath(kBereich, kGrWel)
                                     g.DrawPath(kPen, kGrWel)
+                                    kBereich.Dispose()
                                 End If
                                 kGrWel.Dispose()
                         End Select
+                        kPen.Dispose()
 
                         'Das Bild für die Vorschau zuweisen
                         b = bmpOut
@@ -472,7 +482,9 @@ Public Class frm_risslinie
                     bSec.Y = 0
             End Select
             ' b is Nothing when the strip before the cut has no size, which clears the preview.
+            Dim altBild As Image = pic_Vorschau.Image
             pic_Vorschau.Image = b
+            If altBild IsNot Nothing AndAlso altBild IsNot bmpOri Then altBild.Dispose()
         End If
     End Sub
 End Class
