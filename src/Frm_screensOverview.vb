@@ -12,17 +12,17 @@ Public Class Frm_screensOverview
     Sub New()
         InitializeComponent()
         ' Holds the highest screen index, not the count. The loops run 0 To intNrScreens
-        ' inclusive.
+        ' inclusive, capped at index 4.
         intNrScreens = Screen.AllScreens.Length - 1
     End Sub
 
     Private Sub Frm_screensOverview_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ScreensErmitteln()
         ScreensAnzeigen()
-        If intNrScreens > 5 Then MsgBox("Das Tool unterstützt aktuell max. 5 Bildschirme gleichzeitig")
+        If intNrScreens > 4 Then MsgBox("Das Tool unterstützt aktuell max. 5 Bildschirme gleichzeitig")
     End Sub
     Private Sub ScreensErmitteln()
-        For i = 0 To intNrScreens
+        For i = 0 To Math.Min(intNrScreens, 4)
             If Screen.AllScreens(i).Primary Then
                 ' Text is appended with &=, so this must run only once per form instance.
                 strInh(i) &= LTrim(Str(i)) & ": Bildschirm Primär (" & Screen.AllScreens(i).DeviceName & ")" & vbLf
@@ -74,7 +74,7 @@ Public Class Frm_screensOverview
         If Xmin(intNrScreensMax) > 0 Then intAnpassungLeft = -Xmin(intNrScreensMax)
         If Ymin(intNrScreensMax) < 0 Then intAnpassungTop = Math.Abs(Ymin(intNrScreensMax))
         If Ymin(intNrScreensMax) > 0 Then intAnpassungTop = -Ymin(intNrScreensMax)
-        For i = 0 To intNrScreens
+        For i = 0 To Math.Min(intNrScreens, 4)
             ' Only indexes 0 to 4 have their own button. Any other index keeps btnScr1.
             Dim ctrlFund As Control = btnScr1
             ' With that example, a screen starting at x = 0 maps to (1920 + 0) * 0.131, which is
