@@ -18,7 +18,7 @@ Namespace My
                 ' The current process matches its own name too, so a single running copy already
                 ' counts as 1.
                 Try
-                    If prozess.ProcessName.StartsWith(Pfadname) = True Then Prozesszahl += 1
+                    If String.Equals(prozess.ProcessName, Pfadname, StringComparison.OrdinalIgnoreCase) Then Prozesszahl += 1
                 Catch ex As InvalidOperationException
                     ' The process has exited meanwhile and is not counted.
                 End Try
