@@ -52,7 +52,7 @@ Public Class cls_API
     Enum ShowWindowConstants
         SW_HIDE = 0
         SW_SHOWNORMAL = 1
-        SW_NORMAL = 2
+        SW_NORMAL = 1
         SW_SHOWMINIMIZED = 2
         SW_SHOWMAXIMIZED = 3
         SW_MAXIMIZE = 3
@@ -117,7 +117,7 @@ Public Class cls_API
     End Enum
 
     Public Declare Function CreateCompatibleBitmap Lib "gdi32.dll" (ByVal hdc As IntPtr, ByVal nWidth As Integer, ByVal nHeight As Integer) As IntPtr
-    Public Declare Function SelectObject Lib "gdi32.dll" (ByVal hdc As IntPtr, ByVal hGdiObj As Object) As IntPtr
+    Public Declare Function SelectObject Lib "gdi32.dll" (ByVal hdc As IntPtr, ByVal hGdiObj As IntPtr) As IntPtr
     Public Declare Function BitBlt Lib "gdi32.dll" (ByVal hdc As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
     Public Declare Function CopyImage Lib "user32.dll" (ByVal hImage As IntPtr, ByVal uType As Integer, ByVal cxDesired As Integer, ByVal cyDesired As Integer, ByVal fuFlags As Integer) As IntPtr
 
@@ -194,7 +194,7 @@ Public Class cls_API
     ''' the buffers hold 260 and 80 characters.
     ''' </summary>
     <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)>
-    Structure SHFILEINFO : Dim hIcon As Integer 'icon handle
+    Structure SHFILEINFO : Dim hIcon As IntPtr 'icon handle
         Dim iIcon As Integer 'image index in system image list
         Dim dwAttributes As Integer 'SFGAO_ flags
         <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Dim szDisplayName As String
@@ -253,7 +253,7 @@ Public Class cls_API
     ''' it.
     ''' </summary>
     <Runtime.InteropServices.DllImport("KERNEL32.DLL", EntryPoint:="RtlMoveMemory", ExactSpelling:=True, SetLastError:=True, CharSet:=CharSet.Auto, CallingConvention:=CallingConvention.StdCall)>
-    Public Shared Sub CopyArrayTo(<[In]()> <MarshalAs(UnmanagedType.I4)> ByVal hpvDest As Integer, <[In](), Out()> ByVal hpvSource() As Byte, ByVal cbCopy As Integer)
+    Public Shared Sub CopyArrayTo(<[In]()> ByVal hpvDest As IntPtr, <[In](), Out()> ByVal hpvSource() As Byte, ByVal cbCopy As Integer)
     End Sub
 
 #Region "Allgemeine Funktionen --------------------------------------------------------------------------------------------"
