@@ -191,6 +191,7 @@ Public Class cls_Obj
         For i = 0 To Hoehe Step gap
             gr.DrawLine(penRhm, 0, i, Breite, i)
         Next
+        penRhm.Dispose()
 
     End Sub
 
@@ -214,7 +215,10 @@ Public Class cls_Obj
         b = ptR.X - ptL.X
         h = ptU.Y - ptO.Y
         ' Nothing is drawn if the horizontal or the vertical extent is not positive.
-        If b <= 0 Or h <= 0 Then Exit Sub
+        If b <= 0 Or h <= 0 Then
+            penRhm.Dispose()
+            Exit Sub
+        End If
 
         If fk_art = "h" Then
             gr.DrawLine(penRhm, ptL, ptR)
@@ -224,6 +228,7 @@ Public Class cls_Obj
             gr.DrawLine(penRhm, ptL, ptR)
             gr.DrawLine(penRhm, ptO, ptU)
         End If
+        penRhm.Dispose()
 
 
     End Sub
@@ -318,6 +323,7 @@ Public Class cls_Obj
                 For i = 0 To 7
                     gr.DrawRectangle(penRhm, _rbAnf(i))
                 Next
+                penRhm.Dispose()
 
             Case Else
 
