@@ -204,10 +204,10 @@ Public Class cls_std
     Public Function grafikFormat_alsKuerzel(ByVal iForm As Imaging.ImageFormat, ByRef unbekannt As Boolean) As String
 
         Dim info As String = String.Empty
-        Dim formn As String = iForm.ToString
-        ' The 36 characters from index 14 must be a GUID for any case to match; ToUpper makes the
-        ' match independent of letter case, and a shorter string makes Substring throw.
-        formn = formn.ToUpper.Substring(14, 36)
+        Dim formn As String = iForm.Guid.ToString
+        ' The format's GUID is compared in its 36-character form; ToUpper makes the match
+        ' independent of letter case.
+        formn = formn.ToUpper
 
         Select Case formn
             Case "B96B3CAB-0728-11D3-9D7B-0000F81EF32E"
