@@ -27,9 +27,10 @@ Public Class frm_Fav
             Try
                 For idx As Integer = 0 To _arrFav.Count - 1
                     ' Each entry has the form "Zuw|Bez|Pfad", e.g. "Verz.1|Docs|C:\Docs". An entry
-                    ' with fewer than three parts throws when a part is read, which ends the loop
-                    ' at the Catch, keeping the rows already added.
+                    ' with fewer than three parts is padded, so its missing parts stay empty and
+                    ' the loop goes on with the later entries.
                     Dim arrItem() As String = _arrFav(idx).ToString.Split("|"c)
+                    If arrItem.Length < 3 Then ReDim Preserve arrItem(2)
                     Dim rowNew As New DataGridViewRow
                     grd_Daten.Rows.Add(rowNew)
                     ' An empty first field leaves the cell Nothing, which CellClick and the OK
@@ -116,8 +117,8 @@ Public Class frm_Fav
         If idxRow < 0 Then Exit Sub
         ' Loading the row into the text boxes fires their TextChanged handlers, which write the
         ' same values back into this row.
-        txt_Pfad.Text = grd_Daten.Rows(idxRow).Cells(2).Value.ToString
-        txt_Bez.Text = grd_Daten.Rows(idxRow).Cells(1).Value.ToString
+        txt_Pfad.Text = Convert.ToString(grd_Daten.Rows(idxRow).Cells(2).Value)
+        txt_Bez.Text = Convert.ToString(grd_Daten.Rows(idxRow).Cells(1).Value)
         If grd_Daten.Rows(idxRow).Cells(0).Value Is Nothing Then
             opt_VerzNo.Checked = True
         Else
