@@ -187,7 +187,7 @@ Partial Public Class frm_JaldaVo
         strAkt = ""
 
         'selektiertes Register auch als aktuelles Register setzen
-        aktReg = tab_scr.SelectedTab
+        aktReg = e.TabPage
         aktX = regInfoIndex_Ermitteln(aktReg)
 
         'zum letzten Register springen
@@ -262,7 +262,7 @@ Partial Public Class frm_JaldaVo
         ElseIf System.Windows.Forms.Control.ModifierKeys = Keys.Control Or _
             System.Windows.Forms.Control.ModifierKeys = Keys.ControlKey Then
             strAkt = aktReg.Text
-            ' Ctrl toggles the mark of the tab being left. Unmarking exits before the zoom and
+            ' Ctrl toggles the mark of the tab being selected. Unmarking exits before the zoom and
             ' frame handling below.
             If aktReg.Text.StartsWith("[") Then 'Markierungen umdrehen
                 strAkt = strAkt.Substring(1, strAkt.Length - 2)
@@ -305,6 +305,10 @@ Partial Public Class frm_JaldaVo
         'Ist beim Wechsel auf das aktuelle Blatt ein Auswahlrahmenoptionsobjekt aktiviert?
         'Wenn ja, übernehmen und kein Zoomen sowie Rahmenmarkierung durchführen (aus Fehlervermeidungsgründen)
         If objRb.Status = 2 Then
+            strAkt = tab_scr.SelectedTab.Text
+            If strAkt.StartsWith("[") Then
+                strAkt = strAkt.Substring(1, strAkt.Length - 2)
+            End If
             If strAkt.EndsWith("*") Then
                 strAkt = strAkt.Substring(0, 3)   'nur die Zahl im [001*]
             End If
