@@ -40,7 +40,7 @@ Partial Public Class frm_JaldaVo
         Dim hauptBereich As Rectangle = My.Computer.Screen.Bounds
         ' The dialog reopens at its stored position only if this point lies within the primary
         ' screen's bounds. Otherwise it opens at 50, 50.
-        Dim hauptFenster As New Point(sett.FensterSavePosition_Links, sett.FensterProgPosition_Oben)
+        Dim hauptFenster As New Point(sett.FensterSavePosition_Links, sett.FensterSavePosition_Oben)
         If hauptBereich.Contains(hauptFenster) = False Then 'Hauptprogramm auf 2. Bildschirm verschoben
             'Mit Standardfenster öffnen
             frmSp.Top = 50 : frmSp.Left = 50
@@ -81,8 +81,8 @@ Partial Public Class frm_JaldaVo
                         reg.Text = reg.Text.Substring(0, reg.Text.Length - 1)
                     End If
                     ' zw still holds the position found in the search above, so the active tab
-                    ' gets the path stored for its own name.
-                    If reg.Equals(aktReg) Then strDatNamReg = regArrSavePath.Item(zw)
+                    ' gets the path stored for its own name when it was among the saved tabs.
+                    If reg.Equals(aktReg) AndAlso zw < regArrSaveID.Count Then strDatNamReg = regArrSavePath.Item(zw)
                 Next
             Else : aktReg.Tag = GrafikStatus.GESPEICHERT : strDatNamReg = CStr(frmSp.cbo_datName.Tag) 'Sonst nur das aktive abändern, geht schneller...
             End If
@@ -298,10 +298,11 @@ Partial Public Class frm_JaldaVo
                 ' then taken from this new bitmap, not from the image shown.
                 Dim ms As New System.IO.MemoryStream 'Kopie, Bild auslesen
                 aktPic.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp) 'In MemoryStream laden
-                bmpClone = CType(System.Drawing.Bitmap.FromStream(ms), Bitmap)
-                bmpClone = bmpClone.Clone(objRec, Imaging.PixelFormat.DontCare)
+                Dim bmpVoll As Bitmap = CType(System.Drawing.Bitmap.FromStream(ms), Bitmap)
+                bmpClone = bmpVoll.Clone(objRec, Imaging.PixelFormat.DontCare)
                 Clipboard.SetImage(bmpClone)
                 bmpClone.Dispose()
+                bmpVoll.Dispose() : ms.Dispose()
             Else 'Ansonsten die ganze Grafik kopieren
                 Dim imgKop As Image = CType(aktPic.Image.Clone, Image)
                 Clipboard.SetImage(imgKop)
