@@ -570,6 +570,7 @@ Partial Public Class frm_JaldaVo
             sett.RissLinieFuell = frm.lbl_FarbeBereichBsp.BackColor
             sett.RissEinstSpeichern = frm.chk_EinstSpeichern.Checked
         End If
+        frm.Dispose()
     End Sub
 #End Region
 #Region "Strip.Scr - Rahmen"
@@ -596,9 +597,12 @@ Partial Public Class frm_JaldaVo
         Dim msLok As New System.IO.MemoryStream
         aktPic.Image.Save(msLok, Drawing.Imaging.ImageFormat.Bmp)
         Dim bmpImgLok As Bitmap = Bitmap.FromStream(msLok)
+        Dim bmpVollLok As Bitmap = bmpImgLok
         ' Clone fails when the rectangle reaches outside the bitmap, so auswahlrahmen_Pruefen must
         ' run first.
         bmpImgLok = bmpImgLok.Clone(rec, Drawing.Imaging.PixelFormat.DontCare)
+        bmpVollLok.Dispose()
+        msLok.Dispose()
         Dim zoomEinst As String = tb_ScrZoomWert.Text
         Dim regtext As String = aktReg.Text
         ' Undo must be stored before the image is replaced.
@@ -639,10 +643,13 @@ Partial Public Class frm_JaldaVo
             Dim msLok As New System.IO.MemoryStream
             aktPic.Image.Save(msLok, Drawing.Imaging.ImageFormat.Bmp)
             Dim bmpImgLok As Bitmap = Bitmap.FromStream(msLok)
+            Dim bmpVollLok As Bitmap = bmpImgLok
 
             ' The crop is taken from the current image before the last tab is selected. The
             ' assignment below comes after that switch.
             bmpImgLok = bmpImgLok.Clone(rec, Drawing.Imaging.PixelFormat.DontCare)
+            bmpVollLok.Dispose()
+            msLok.Dispose()
 
             tab_scr.SelectedIndex = tab_scr.TabCount - 1
             aktPic.Image = bmpImgLok
