@@ -20,6 +20,8 @@ Partial Public Class frm_JaldaVo
             tb_AnsCursorHand.Checked = False
             tb_AnsCursorHand_Click(tb_AnsCursorHand, Nothing)
         End If
+        Dim mstream As MemoryStream = Nothing
+        Dim bmpKopiequelle As System.Drawing.Bitmap = Nothing
         Try
 
             Dim intWidth As Integer = Me.aktPic.Image.Width
@@ -29,7 +31,6 @@ Partial Public Class frm_JaldaVo
             '-----------------------------------------------------------------------------
             Dim strItem As String
             Dim bmpNeuScr As System.Drawing.Bitmap
-            Dim bmpKopiequelle As System.Drawing.Bitmap
             Dim rctAusschnittsMarkierung As System.Drawing.Rectangle
             ' Rahmbereich bestimmen, Start links, oben
             rctAusschnittsMarkierung = New Rectangle(0, 0, Me.aktPic.Image.Width, Me.aktPic.Image.Height)
@@ -54,7 +55,7 @@ Partial Public Class frm_JaldaVo
             '-----------------------------------------------------------------------------
             ' Aktuelle Grafik als Arbeitskopie speichern
             '-----------------------------------------------------------------------------
-            Dim mstream As MemoryStream = New MemoryStream()
+            mstream = New MemoryStream()
             ' Round-tripping through a BMP stream gives a working copy that is independent of the
             ' displayed image. Image.FromStream requires the stream to stay open for the lifetime
             ' of the bitmap, so mstream must not be closed while bmpKopiequelle is in use.
@@ -103,6 +104,9 @@ Partial Public Class frm_JaldaVo
             MessageBox.Show("Problem beim Übernehmen der Ausschnitts." & vbNewLine & vbNewLine & _
             "Originalfehlermeldung:" & vbNewLine & ex.Message, "Problem bei der Übernahme", MessageBoxButtons.OK, _
                 MessageBoxIcon.Warning)
+        Finally
+            If bmpKopiequelle IsNot Nothing AndAlso bmpKopiequelle IsNot aktPic.Image Then bmpKopiequelle.Dispose()
+            If mstream IsNot Nothing Then mstream.Dispose()
         End Try
 
     End Sub
@@ -682,7 +686,7 @@ Partial Public Class frm_JaldaVo
             ' is that tab. Otherwise just its caption is listed.
             If strTabTxt.StartsWith("[") Then
                 ' hier ist eine Grafik enthalten
-                If strTabTxt.EndsWith("*") Then strTabTxt = strTabTxt.Substring(0, 3)
+                If strTabTxt.EndsWith("*") Then strTabTxt = strTabTxt.Substring(0, strTabTxt.Length - 1)
                 frmJcInfo.Text = "Informationen zu Grafik in Register '" & strTabTxt & "'"
                 Dim intKlick As Integer = regInfoIndex_Ermitteln(aktReg)
                 frmJcInfo.txt_info.Text = objStd.grafikInfo_alsText(aktPic.Image, intKlick, regInfo)
@@ -699,6 +703,7 @@ Partial Public Class frm_JaldaVo
         End If
         frmJcInfo.txt_info.BackColor = Color.White
         frmJcInfo.ShowDialog()
+        frmJcInfo.Dispose()
 
     End Sub
 
