@@ -346,12 +346,12 @@ Partial Public Class frm_JaldaVo
             Try
                 ' A clone is handed to the clipboard and the file, so disposing it below leaves
                 ' the picture shown in aktPic intact.
-                Dim bild As Image = CType(aktPic.Image.Clone, Image)
-                System.Windows.Forms.Clipboard.SetImage(bild)
-                With bild
-                    .Save(tmpPfad)
-                    .Dispose()
-                End With
+                Using bild As Image = CType(aktPic.Image.Clone, Image)
+                    System.Windows.Forms.Clipboard.SetImage(bild)
+                    With bild
+                        .Save(tmpPfad)
+                    End With
+                End Using
             Catch ex As Exception
                 MessageBox.Show("Problem beim Kopieren der Grafik in die Zwischenablage bzw. bei der Erzeugung der temporären Datei." & vbCrLf & vbCrLf & "Originalfehlermeldung:" & vbCrLf & ex.Message, "Problem mit Zwischenablage", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
@@ -376,11 +376,11 @@ Partial Public Class frm_JaldaVo
                         Dim intInd As Integer = param.IndexOf("#DATEI#")
                         Dim vl2 As Integer = intInd + 7
                         Dim tmpStr As String = param.Substring(intInd, 7)
-                        ' Only the first "#DATEI#" is replaced. The whole parameter string is then
-                        ' wrapped in quotes, so "-open #DATEI#" is passed as one argument: "-open
-                        ' <settPfad>JaldaVo_Uebergabe.png".
-                        Dim neuStr As String = (param.Substring(0, intInd) + tmpPfad + param.Substring(vl2))
-                        param = """" & neuStr & """"
+                        ' Only the first "#DATEI#" is replaced. Only the file path is wrapped in
+                        ' quotes, so "-open #DATEI#" is passed as: -open
+                        ' "<settPfad>JaldaVo_Uebergabe.png".
+                        Dim neuStr As String = (param.Substring(0, intInd) + """" + tmpPfad + """" + param.Substring(vl2))
+                        param = neuStr
                     End If
                     Dim pr As Process = Process.Start(pfad, param)
                 End If
