@@ -113,7 +113,6 @@ Partial Public Class frm_JaldaVo
                 cnm_Wechsel.Enabled = False
             End If
             farbe = False
-            kontextMenue = False
             cnm_Wechsel.Enabled = True
             If regNr = aktRegVorschau Then
                 cnm_MarkEntf.Enabled = False
@@ -292,7 +291,7 @@ Partial Public Class frm_JaldaVo
                 Dim fragBild As DialogResult
                 Dim antwortText As String = "Aktuelles Register '" & aktTitle & "' löschen?"
                 ' The wording changes only when the raw title ends with "*]".
-                If aktReg.Text.EndsWith("*]") Then antwortText = "Aktuelles Register '" & aktTitle & "' mit noch nicht" & vbNewLine & "gespeicherter Grafik löschen?"
+                If aktReg.Text.EndsWith("*]") Or aktReg.Text.EndsWith("*") Then antwortText = "Aktuelles Register '" & aktTitle & "' mit noch nicht" & vbNewLine & "gespeicherter Grafik löschen?"
                 fragBild = MessageBox.Show(antwortText, "Löschen bestätigen", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 If fragBild = Windows.Forms.DialogResult.Yes Then
                     ' Called before Remove, because undo_speichern finds the page by its title and
@@ -476,6 +475,9 @@ Partial Public Class frm_JaldaVo
                 RemoveHandler UndoRedoItem.MouseHover, AddressOf cnm_Redo_MouseHover
                 RemoveHandler UndoRedoItem.Click, AddressOf cnm_Redo_ItemClicked
                 cnm_Redo.Items.RemoveAt(i)
+                Dim entferneRedoObj As cls_undo = redo(i)
+                If entferneRedoObj.PfadTempUndo IsNot Nothing AndAlso File.Exists(entferneRedoObj.PfadTempUndo) Then File.Delete(entferneRedoObj.PfadTempUndo)
+                If entferneRedoObj.PfadTempRedo IsNot Nothing AndAlso File.Exists(entferneRedoObj.PfadTempRedo) Then File.Delete(entferneRedoObj.PfadTempRedo)
                 redo.RemoveAt(i)
             Next
             undoRedo_Anzeige() ' Aufruf zum setzen von Menü- und Toolbarbuttons
@@ -597,10 +599,10 @@ Partial Public Class frm_JaldaVo
         If undoMAx > undoMaxOrd Then
             ' Both handlers are detached before the item leaves the menu, mirroring the AddHandler
             ' calls made when it was created.
-            Dim UndoMenuItem As ToolStripMenuItem = cnm_Undo.Items(undoMaxOrd)
+            Dim UndoMenuItem As ToolStripMenuItem = cnm_Undo.Items(undoMAx)
             RemoveHandler UndoMenuItem.MouseHover, AddressOf cnm_Undo_MouseHover
             RemoveHandler UndoMenuItem.Click, AddressOf cnm_Undo_ItemClicked
-            Dim entferneUndoObj As cls_undo = undo(undoMaxOrd)
+            Dim entferneUndoObj As cls_undo = undo(undoMAx)
             ' The temporary files of the dropped entry are deleted together with it. An entry
             ' recorded without an image has an empty path, which File.Exists rejects.
             If entferneUndoObj.PfadTempUndo IsNot Nothing Then
@@ -613,7 +615,7 @@ Partial Public Class frm_JaldaVo
                     File.Delete(entferneUndoObj.PfadTempRedo)
                 End If
             End If
-            undo.RemoveAt(undoMaxOrd)
+            undo.RemoveAt(undoMAx)
             cnm_Undo.Items.Remove(UndoMenuItem)
         End If
         Dim undoMaxNew As Int32 = cnm_Undo.Items.Count - 1
