@@ -52,9 +52,9 @@ Partial Public Class frm_JaldaVo
                     ' neuer Tab wurde geloescht; beim rueckgaengig machen muss er also wieder angelegt werden
                     'wenn Tab/Register noch nicht existiert -> erstellen
                     Dim newTabIdx As Integer = tab_scr.TabPages.Count
-                    ' If the tab cannot be created, the sub ends here, and the list updates and
-                    ' undoRedo_Anzeige below do not run.
-                    If neuesRegister(newTabIdx, strMyElementKennung) = False Then Exit Sub
+                    ' If the tab cannot be created, the loop ends here, and only the entries already
+                    ' processed are moved to the redo list.
+                    If neuesRegister(newTabIdx, strMyElementKennung) = False Then itemNr = entfpos - 1 : Exit For
                     'neu erstellten Tab aktivieren, dann Grafik einfuegen
 
                     MyNewTab = tab_scr.TabPages(registerIndex_aus_Bez(strMyElementKennung))
@@ -121,6 +121,7 @@ Partial Public Class frm_JaldaVo
                     MyNewTab = tab_scr.TabPages(registerIndex_aus_Bez(strMyElementKennung))
                     ' The redo file is saved before Remove so that redo can rebuild this tab from
                     ' it.
+                    tab_scr.SelectedTab = MyNewTab
                     entfernt(entfpos) = redo_Datei_speichern(tempRedoPfad, MyNewTab)
                     tab_scr.TabPages.Remove(MyNewTab)
             End Select
@@ -282,6 +283,7 @@ Partial Public Class frm_JaldaVo
                 geladeneGrafik.Save(aktDatNamRedo)
                 'Nach Speichern, den Pfad/Dateinamen setzen, da er später für Undo-Info wieder benötigt wird
                 pfad = aktDatNamRedo
+                rdGespeichert = True
             Catch ex_gsp As Exception
                 MessageBox.Show("Problem beim Speichern der temporären" & vl & "Datei zur Wiederherstellung über Redo" & vl2 & "Originalfehlermeldung:" & vl & ex_gsp.Message, "Problem", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
@@ -405,7 +407,7 @@ Partial Public Class frm_JaldaVo
                     'Registerstati, Grafikstati und Pfad (von oben) eintragen, Pfad nur im Infobereich anzeigen
                     regInfo(1, myRegInfoIdx) = MyGrafikStati
                     regInfo(2, myRegInfoIdx) = MyRegisterStati
-                    regInfo(3, myRegInfoIdx) = tempRedoPfad
+                    regInfo(3, myRegInfoIdx) = sglPfadOriginal
                     regInfo(4, myRegInfoIdx) = "100%"
                     'GUI-Anzeige setzen, in diesem Fall nichts weiter als BxH, Dateiname, etc. im Infofenster
                     tab_scr_SelectedIndexChanged(MyNewTab, Nothing)
@@ -414,7 +416,7 @@ Partial Public Class frm_JaldaVo
                 Case 4, 6, 8, 10, 12, 14, 16, 18
                     ' Tab neu anlegen und Grafik aus der Redo-Datei laden
                     Dim newTabIdx As Integer = tab_scr.TabPages.Count
-                    If neuesRegister(newTabIdx, strMyElementKennung) = False Then Exit Sub
+                    If neuesRegister(newTabIdx, strMyElementKennung) = False Then itemNr = entfpos - 1 : Exit For
                     'neu erstellten Tab aktivieren, dann Bild laden
                     MyNewTab = CType(tab_scr.TabPages(registerIndex_aus_Bez(strMyElementKennung)), TabPage)
                     tab_scr.SelectedTab = MyNewTab
@@ -450,11 +452,12 @@ Partial Public Class frm_JaldaVo
         ' items aus Undo und Liste und MenuList
         Dim itm2 As ToolStripMenuItem
         For entfpos = cnm_Undo.Items.Count - 1 To 0 Step -1
-            If entfpos > maxUndo Then
+            If entfpos >= maxUndo Then
                 itm2 = CType(cnm_Undo.Items(entfpos), ToolStripMenuItem)
                 RemoveHandler itm2.MouseHover, AddressOf cnm_Undo_MouseHover
                 RemoveHandler itm2.Click, AddressOf cnm_Undo_ItemClicked
                 cnm_Undo.Items.RemoveAt(entfpos)
+                undo.RemoveAt(entfpos)
             End If
         Next entfpos
 
@@ -561,6 +564,7 @@ Partial Public Class frm_JaldaVo
             Menue_Toolbar_GrafikSteuerung(Nothing)
             bearbeitungsErfolgt = True
         End If
+        sichBearb.Dispose()
         Return bearbeitungsErfolgt
     End Function
 
