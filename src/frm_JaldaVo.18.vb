@@ -174,15 +174,16 @@ Partial Public Class frm_JaldaVo
                         ' origin.
                         If rec1.Width = 0 Then                          'wenn die Fläche links vom Rahmen 0 ist.
 
-                            Dim bmpTeilneu2 As New Bitmap(rec2.Width, bmpOri.Height)
+                            Dim bmpTeilneu2 As Bitmap
                             ' Bitmap.Clone throws OutOfMemoryException when the rectangle is not
-                            ' inside the image. The Catch below then shows the message, and
-                            ' execution continues after the Select with rec as it was set before
-                            ' the Try.
+                            ' inside the image. The Catch below then shows the message and the
+                            ' function returns False.
                             bmpTeilneu2 = bmpOri.Clone(rec2, PixelFormat.Undefined)
                             Dim bmpNeu2 As New Bitmap(rec2.Width, bmpOri.Height)
                             Dim grNeu2 As Graphics = Graphics.FromImage(bmpNeu2)
-                            grNeu2.DrawImage(bmpTeilneu2, New Point(rec1.Width, 0))
+                            grNeu2.DrawImage(bmpTeilneu2, New Rectangle(rec1.Width, 0, bmpTeilneu2.Width, bmpTeilneu2.Height))
+                            grNeu2.Dispose()
+                            bmpTeilneu2.Dispose()
 
                             bmpNeu = bmpNeu2
                             rec.Width = bmpNeu2.Width
@@ -197,7 +198,7 @@ Partial Public Class frm_JaldaVo
 
                             Dim bmpNeu1 As New Bitmap(rec1.Width, bmpOri.Height)
                             Dim grNeu1 As Graphics = Graphics.FromImage(bmpNeu1)
-                            grNeu1.DrawImage(bmpTeilneu1, New Point(0, 0))
+                            grNeu1.DrawImage(bmpTeilneu1, New Rectangle(0, 0, bmpTeilneu1.Width, bmpTeilneu1.Height))
 
                             bmpNeu = bmpNeu1
                             rec.Width = bmpNeu1.Width
@@ -236,11 +237,10 @@ Partial Public Class frm_JaldaVo
                             ' stays transparent wherever nothing is filled.
                             Dim bmpNeu3 As New Bitmap(rec1.Width + rec2.Width + breiteNeu, bmpOri.Height)
                             Dim grNeu3 As Graphics = Graphics.FromImage(bmpNeu3)
-                            ' The parts keep the resolution of bmpOri. DrawImage with a Point
-                            ' draws at physical size, so pixels map 1:1 only while that resolution
-                            ' equals the new bitmap's.
-                            grNeu3.DrawImage(bmpTeilneu1, New Point(0, 0))
-                            grNeu3.DrawImage(bmpTeilneu2, New Point(rec1.Width + breiteNeu, 0))
+                            ' The parts keep the resolution of bmpOri, so they are drawn into
+                            ' rectangles of their pixel size to map pixels 1:1.
+                            grNeu3.DrawImage(bmpTeilneu1, New Rectangle(0, 0, bmpTeilneu1.Width, bmpTeilneu1.Height))
+                            grNeu3.DrawImage(bmpTeilneu2, New Rectangle(rec1.Width + breiteNeu, 0, bmpTeilneu2.Width, bmpTeilneu2.Height))
 
                             'jetzt die Leiste einzeichen. Dazu müssen die Koordinaten neu festgelegt werden.
                             Dim xGrLnVor As Integer = sett.RissLinieDicke   'Linie wird links vom Rahmen gezeichnet. Deshalb vorab den Wert merken
@@ -257,6 +257,7 @@ Partial Public Class frm_JaldaVo
                                     Dim brush0 As New SolidBrush(sett.RissLinieFuell)
                                     'neues Rechteck der Bereichsbreite
                                     grNeu3.FillRectangle(brush0, pktA.X, pktA.Y, pktD.X - pktA.X, pktB.Y - pktA.Y)
+                                    brush0.Dispose()
 
                                     'ansonsten, sofern keine Linie-Bereich, siehe oben, den Bereich füllen
                                 Case "&Durchgehende Linie", "Ge&strichelte Linie", "Ge&punktete Linie", "St&richpunktierte Linie"
@@ -296,6 +297,7 @@ Partial Public Class frm_JaldaVo
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         'neues Rechteck der Bereichsbreite
                                         grNeu3.FillRectangle(brush, pktA.X, pktA.Y, pktD.X - pktA.X, pktB.Y - pktA.Y)
+                                        brush.Dispose()
                                         'die Kontur wird mit ihrer vollen Breite gezeichnet. Die Linie wird innen und außen 
                                         'gezogen. Da die Koordinaten der Kontur die Kontur nach auße begrenzen, sind sie bereits 
                                         'entsprechend angepasst.
@@ -356,6 +358,7 @@ Partial Public Class frm_JaldaVo
 
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         grNeu3.FillPath(brush, gPath)
+                                        brush.Dispose()
                                         grNeu3.DrawPath(rissPen, gPath)
 
                                     End If
@@ -402,6 +405,7 @@ Partial Public Class frm_JaldaVo
 
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         grNeu3.FillPath(brush, gPath)
+                                        brush.Dispose()
                                         grNeu3.DrawPath(rissPen, gPath)
 
                                     End If
@@ -410,6 +414,7 @@ Partial Public Class frm_JaldaVo
 
                             End Select
 
+                            rissPen.Dispose()
                             bmpNeu = bmpNeu3
                             rec.Width = bmpNeu3.Width
                             rec.Height = bmpNeu3.Height
@@ -426,6 +431,7 @@ Partial Public Class frm_JaldaVo
 
                     Catch ex As Exception
                         MsgBox("Problem beim Erstellen des vertikalen Schnitts" & vl2 & "Versuchen Sie bitte das Problem anhand der Original-Fehlermeldung zu lösen" & vl & ex.Message, MsgBoxStyle.Exclamation, "Problem")
+                        Return False
                     End Try
 
                 Case "h"            '-----------------horizontale Methode--------------------------------------
@@ -464,7 +470,9 @@ Partial Public Class frm_JaldaVo
 
                             Dim bmpNeu2 As New Bitmap(bmpOri.Width, rec2.Height)
                             Dim grNeu2 As Graphics = Graphics.FromImage(bmpNeu2)
-                            grNeu2.DrawImage(bmpTeilneu2, New Point(0, rec1.Height))
+                            grNeu2.DrawImage(bmpTeilneu2, New Rectangle(0, rec1.Height, bmpTeilneu2.Width, bmpTeilneu2.Height))
+                            grNeu2.Dispose()
+                            bmpTeilneu2.Dispose()
 
                             bmpNeu = bmpNeu2
                             rec.Width = bmpNeu2.Width
@@ -477,7 +485,7 @@ Partial Public Class frm_JaldaVo
 
                             Dim bmpNeu1 As New Bitmap(bmpOri.Width, rec1.Height)
                             Dim grNeu1 As Graphics = Graphics.FromImage(bmpNeu1)
-                            grNeu1.DrawImage(bmpTeilneu1, New Point(0, 0))
+                            grNeu1.DrawImage(bmpTeilneu1, New Rectangle(0, 0, bmpTeilneu1.Width, bmpTeilneu1.Height))
 
                             bmpNeu = bmpNeu1
                             rec.Width = bmpNeu1.Width
@@ -512,8 +520,8 @@ Partial Public Class frm_JaldaVo
                             ' 20 gives 390.
                             Dim bmpNeu3 As New Bitmap(bmpOri.Width, rec1.Height + rec2.Height + breiteNeu)
                             Dim grNeu3 As Graphics = Graphics.FromImage(bmpNeu3)
-                            grNeu3.DrawImage(bmpTeilneu1, New Point(0, 0))
-                            grNeu3.DrawImage(bmpTeilneu2, New Point(0, rec1.Height + breiteNeu))
+                            grNeu3.DrawImage(bmpTeilneu1, New Rectangle(0, 0, bmpTeilneu1.Width, bmpTeilneu1.Height))
+                            grNeu3.DrawImage(bmpTeilneu2, New Rectangle(0, rec1.Height + breiteNeu, bmpTeilneu2.Width, bmpTeilneu2.Height))
 
                             'jetzt die Leiste einzeichen. Dazu müssen die Koordinaten neu festgelegt werden.
                             Dim yGrLnVor As Integer = sett.RissLinieDicke   'Linie wird oberhalb vom Rahmen gezeichnet; Wert vorab organisieren
@@ -530,6 +538,7 @@ Partial Public Class frm_JaldaVo
                                     Dim brush0 As New SolidBrush(sett.RissLinieFuell)
                                     'neues Rechteck der Bereichsbreite
                                     grNeu3.FillRectangle(brush0, pktA.X, pktA.Y, pktB.X - pktA.X, pktD.Y - pktA.Y)
+                                    brush0.Dispose()
 
                                 Case "&Durchgehende Linie", "Ge&strichelte Linie", "Ge&punktete Linie", "St&richpunktierte Linie"
 
@@ -568,6 +577,7 @@ Partial Public Class frm_JaldaVo
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         'neues Rechteck der Bereichsbreite
                                         grNeu3.FillRectangle(brush, pktA.X, pktA.Y, pktB.X - pktA.X, pktD.Y - pktA.Y)
+                                        brush.Dispose()
                                         'die Kontur wird mit ihrer vollen Breite gezeichnet. Die Linie wird innen und außen 
                                         'gezogen. Da die Koordinaten der Kontur die Kontur nach auße begrenzen, sind sie bereits 
                                         'entsprechend angepasst.
@@ -619,6 +629,7 @@ Partial Public Class frm_JaldaVo
 
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         grNeu3.FillPath(brush, gPath)
+                                        brush.Dispose()
                                         grNeu3.DrawPath(rissPen, gPath)
 
                                     End If
@@ -662,6 +673,7 @@ Partial Public Class frm_JaldaVo
 
                                         Dim brush As New SolidBrush(sett.RissLinieFuell)
                                         grNeu3.FillPath(brush, gPath)
+                                        brush.Dispose()
                                         grNeu3.DrawPath(rissPen, gPath)
 
                                     End If
@@ -670,6 +682,7 @@ Partial Public Class frm_JaldaVo
 
                             End Select
 
+                            rissPen.Dispose()
                             bmpNeu = bmpNeu3
                             rec.Width = bmpNeu3.Width
                             rec.Height = bmpNeu3.Height
@@ -683,6 +696,7 @@ Partial Public Class frm_JaldaVo
 
                     Catch ex As Exception
                         MsgBox("Problem beim Erstellen des horizontalen Schnitts" & vl2 & "Versuchen Sie bitte das Problem anhand der Original-Fehlermeldung zu lösen" & vl & ex.Message, MsgBoxStyle.Exclamation, "Problem")
+                        Return False
                     End Try
 
             End Select
