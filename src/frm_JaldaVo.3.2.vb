@@ -23,7 +23,7 @@ Partial Public Class frm_JaldaVo
 			Dim _YYdatB As String
 
 			Try
-				_YYFnB = "Update.bat"
+				_YYFnB = IO.Path.Combine(IO.Path.GetDirectoryName(_YYUpdate), "Update.bat")
 				' Clear attributes such as read-only. Otherwise the plain DEL in the batch loop
 				' could never remove the exe.
 				If GetAttr(_YYOrg) <> 0 Then SetAttr(_YYOrg, FileAttribute.Normal)
@@ -57,7 +57,7 @@ Partial Public Class frm_JaldaVo
 				FileClose(_YYFnrB)
 				' Shell returns at once, so this handler finishes and the process can exit while
 				' the batch file is still waiting to delete the exe.
-				Shell(_YYFnB, Microsoft.VisualBasic.AppWinStyle.MinimizedFocus)
+				Shell("""" & _YYFnB & """", Microsoft.VisualBasic.AppWinStyle.MinimizedFocus)
 			Catch ex As System.Exception
 				MessageBox.Show("Problem bei der Dateiübernahme nach dem Online-Update." & _
 				vl & _
