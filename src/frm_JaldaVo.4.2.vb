@@ -53,7 +53,9 @@ Partial Public Class frm_JaldaVo
                     Dim dirInfo As New DirectoryInfo(argSett)
                     ' Any exception while inspecting an argument is caught below and ends the
                     ' program, showing the original message.
-                    If (dirInfo.Attributes And FileAttributes.Directory) <> 0 Then  'Verzeichnis
+                    If Not dirInfo.Exists AndAlso Not File.Exists(argSett) Then
+                        argVerz = argSett
+                    ElseIf (dirInfo.Attributes And FileAttributes.Directory) <> 0 Then  'Verzeichnis
 
                         Try
                             Dim n As New DirectoryInfo(argSett)
@@ -312,6 +314,7 @@ Partial Public Class frm_JaldaVo
                 frmIT.txt_info.SelectionLength = 0
                 frmIT.Text = "Mit Standardeinstellungen starten?"
                 auswahl = frmIT.ShowDialog(Me)
+                frmIT.Dispose()
 
                 'Entscheidung des Users auswerten
                 If auswahl = Windows.Forms.DialogResult.No Then     'Einstellungsdatei einlesen angefordert
@@ -435,6 +438,7 @@ Partial Public Class frm_JaldaVo
         'Grafik-Vorbereitung für Einstellungen Bildschirm-Zoom-Faktor
         Dim g As Graphics = Me.CreateGraphics()
         Dim DpiX As Int32 = CInt(g.DpiX)
+        g.Dispose()
         ' Scale factor relative to 96 dpi, which is 100 % display scaling. 96 dpi gives 1.0, 120
         ' dpi gives 1.25 and 144 dpi gives 1.5. DpiX is rounded to an integer first.
         screenRes = CSng(DpiX / 96.0) ' Auflösung
