@@ -134,7 +134,7 @@ Partial Public Class frm_JaldaVo
                 If e.KeyCode = Keys.Up Then
                     ' Only a finished frame (Status 2) can be moved with the arrow keys.
                     If objRb.Status = 2 Then
-                        If rbPos.Y >= rand Then
+                        If rbPos.Y > rand Then
                             ' rbPos and mP always move together, so the frame keeps its size and
                             ' only shifts by one pixel.
                             rbPos.Y = rbPos.Y - 1
@@ -152,7 +152,7 @@ Partial Public Class frm_JaldaVo
                     End If
                 ElseIf e.KeyCode = Keys.Left Then
                     If objRb.Status = 2 Then
-                        If rbPos.X >= rand Then
+                        If rbPos.X > rand Then
                             rbPos.X = rbPos.X - 1
                             mP.X = mP.X - 1
                             anzeigeAktualisieren()
@@ -311,8 +311,10 @@ Partial Public Class frm_JaldaVo
                 End If
 
             Catch ex As Exception
+                tmClp.Enabled = False
                 MessageBox.Show("Problem bei der Statusabfrage der Zwischenablage" & vl2 & _
                             "Originalfehlermeldung:" & vl & ex.Message, "Problem", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                tmClp.Enabled = Me.Visible
             End Try
         End If 'If Me.Visible...
 
@@ -425,6 +427,7 @@ Partial Public Class frm_JaldaVo
                 frmInfoText.Text = "Programm beenden?"
 
                 Dim resFrage As DialogResult = frmInfoText.ShowDialog
+                frmInfoText.Dispose()
 
                 If resFrage = Windows.Forms.DialogResult.Cancel Then
                     ' Cancelling stops the close before settings are saved, hotkeys released or
