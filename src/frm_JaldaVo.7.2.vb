@@ -63,7 +63,7 @@ Partial Public Class frm_JaldaVo
                             ' handled only as the version comment.
                             If Kommentar.Contains("Programmversion:") Then      'Programmversion prüfen (wichtig bei Neueinlesen von anderem PC)
                                 ProgVers = Kommentar.Substring(letzte).Trim
-                                If ProgVers <> My.Application.Info.Version.ToString Then
+                                If ProgVers <> "" AndAlso ProgVers <> My.Application.Info.Version.ToString Then
                                     InfoProgVers = "- Programmversion laut Datei: " & ProgVers & vbCrLf & "- Aktuelle Version 'JaldaVo.exe': " & My.Application.Info.Version.ToString
                                 ElseIf ProgVers = "" Then
                                     InfoProgVers = "- Programmversion laut Datei: >> nicht gefunden >>"
