@@ -121,6 +121,7 @@ Partial Public Class frm_JaldaVo
         ' GetCursorInfo requires cbSize to be set to the structure size before the call.
         cur.cbSize = Marshal.SizeOf(cur)
         tempRet = cls_API.GetCursorInfo(cur)
+        cls_API.ShowCursor(False)
         If tempRet = 0 Then Return False
         Dim ici As New cls_API.ICONINFO
         tempRet = cls_API.GetIconInfo(cur.hCursor, ici)
@@ -133,6 +134,7 @@ Partial Public Class frm_JaldaVo
 
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.DrawIcon(Icon.FromHandle(cur.hCursor), MCur_IconX, MCur_IconY)
+        g.Dispose()
 
         Return bolReturn
     End Function
@@ -369,8 +371,10 @@ Partial Public Class frm_JaldaVo
                 opt_ScrArea.Tag = frmGS.Tag.ToString
                 ' Crops the full-screen capture to the selected rectangle. PixelFormat.Undefined
                 ' keeps the source format.
+                Dim bmpVoll As Bitmap = bmp
                 bmp = CType(bmp.Clone(frmGS.Ausschnitt, PixelFormat.Undefined), Bitmap)
                 frmGS.Dispose()
+                bmpVoll.Dispose()
 
                 Me.Visible = True
 
@@ -464,6 +468,11 @@ Ausstieg:
         While myWebBrowser.ReadyState <> WebBrowserReadyState.Complete
             Application.DoEvents()
         End While
+
+        If myWebBrowser.Document Is Nothing OrElse myWebBrowser.Document.Body Is Nothing Then
+            myWebBrowser.Dispose()
+            Return Nothing
+        End If
 
         ' The control is resized to the full scroll size, so DrawToBitmap covers the whole page
         ' and not only the visible part.
