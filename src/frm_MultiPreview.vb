@@ -68,9 +68,10 @@ Public Class frm_MultiPreview
                 fRatio = CType(CType(iMaxHeight, Double) / CType(iHeight, Double), Single)
             End If
 
-            Dim fnt_Info As New System.Drawing.Font("Arial", 9)
-            ' The index is zero-based and padded to three digits, so the first row shows 000.
-            e.Graphics.DrawString(e.Index.ToString("D3"), fnt_Info, Brushes.Black, New Point(e.Bounds.X + 2, e.Bounds.Y + 10))
+            Using fnt_Info As New System.Drawing.Font("Arial", 9)
+                ' The index is zero-based and padded to three digits, so the first row shows 000.
+                e.Graphics.DrawString(e.Index.ToString("D3"), fnt_Info, Brushes.Black, New Point(e.Bounds.X + 2, e.Bounds.Y + 10))
+            End Using
 
             Dim iconRect As New Rectangle(e.Bounds.X + 30, e.Bounds.Y + 3, CType(fRatio * iWidth, Integer), CType((fRatio * iHeight), Integer))
             e.Graphics.DrawImage(imgEntry, iconRect)
