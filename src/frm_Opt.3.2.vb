@@ -377,16 +377,20 @@ Partial Public Class frm_Opt
             Else
                 txtAlt = "False"
             End If
-            txtStrg = "False"
+            For modStrg = 0 To 1
+            If modStrg = 1 Then
+                txtStrg = "True"
+            Else
+                txtStrg = "False"
+            End If
             For modUmsch = 0 To 4 Step 4
                 If modUmsch = 4 Then
                     txtUmsch = "True"
                 Else
                     txtUmsch = "False"
                 End If
-                ' Only four modifier sets are tried: 0 (none), 4 (Shift), 1 (Alt) and 5
-                ' (Alt+Shift). modStrg stays 0 and txtStrg stays "False", so no Ctrl combination
-                ' is ever tested. The bits follow the Win32 values MOD_ALT = 1, MOD_CONTROL = 2
+                ' All eight modifier sets of Alt, Strg and Umsch are tried. The bits follow the
+                ' Win32 values MOD_ALT = 1, MOD_CONTROL = 2
                 ' and MOD_SHIFT = 4.
                 modifikatoren = modAlt Or modStrg * 2 Or modUmsch
                 For Each eintrag In sett.HotKeyListe
@@ -442,6 +446,7 @@ Partial Public Class frm_Opt
                     End If
                 Next
             Next
+            Next
         Next
     End Sub
 
@@ -487,7 +492,7 @@ Partial Public Class frm_Opt
             ' in front of the key name. Example: "TrueFalseTrue05 - Entf" gives modTxt "ALT +
             ' UMSCH" and tasteTxt "Entf".
             tasteTxt = rest.Substring(pos + 5)
-            If tasteTxt = "00 - KEINE" Then
+            If rest.Substring(pos) = "00 - KEINE" Then
                 If modTxt.Length > 0 Then
                     cbo_HKUnzul.Items.Add(modTxt)
                 End If
