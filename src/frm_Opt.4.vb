@@ -31,24 +31,28 @@ Partial Public Class frm_Opt
             Case 0
                 Taste = Me.cbo_HKScrHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKScrALT.Checked = True Then tasteAlt = 1
+                If chk_HKScrSTRG.Checked = True Then tasteStrg = 1
                 If chk_HKScrUMSCH.Checked = True Then tasteUmsch = 4
             Case 1
                 Taste = Me.cbo_HKWindHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKWindALT.Checked = True Then tasteAlt = 1
+                If chk_HKWindSTRG.Checked = True Then tasteStrg = 1
                 If chk_HKWindUMSCH.Checked = True Then tasteUmsch = 4
             Case 2
                 Taste = Me.cbo_HKElemHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKElemALT.Checked = True Then tasteAlt = 1
+                If chk_HKElemSTRG.Checked = True Then tasteStrg = 1
                 If chk_HKElemUMSCH.Checked = True Then tasteUmsch = 4
             Case 3
                 Taste = Me.cbo_HKAreaHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKAreaALT.Checked = True Then tasteAlt = 1
+                If chk_HKAreaSTRG.Checked = True Then tasteStrg = 1
                 If chk_HKAreaUMSCH.Checked = True Then tasteUmsch = 4
 
         End Select
 
         ' Die Zusatztasten immer addieren
-        zusatzTasten = (tasteAlt Or (tasteStrg * 2) Or (tasteUmsch * 4))
+        zusatzTasten = (tasteAlt Or (tasteStrg * 2) Or tasteUmsch)
 
         Dim item As DictionaryEntry
 
@@ -68,15 +72,15 @@ Partial Public Class frm_Opt
 #Region "Global Hotkey"
 
     ''' <summary>
-    ''' The atom name is the thread id as eight hex digits followed by the form name, e.g. thread 10
-    ''' gives "0000000A" plus the name. The atom then serves as the hotkey id stored in
+    ''' The atom name is the thread id as eight hex digits followed by the form name and ind, e.g. thread 10
+    ''' gives "0000000A" plus the name and the index. The atom then serves as the hotkey id stored in
     ''' _hotKeyID(ind).
     ''' </summary>
     Private Sub RegisterGlobalHotKey(ByVal ind As Integer, ByVal hotkey As Keys, ByVal modifiers As Integer)
 
         Try
 
-            Dim text As String = System.Threading.Thread.CurrentThread.ManagedThreadId.ToString("X8") & frm_JaldaVo.Name
+            Dim text As String = System.Threading.Thread.CurrentThread.ManagedThreadId.ToString("X8") & frm_JaldaVo.Name & ind.ToString
 
             ' hotKeyID in Abhängigkeit von ind für den entsprechenden Screenshot-Art setzen
             _hotKeyID(ind) = cls_API.GlobalAddAtom(text)
