@@ -184,7 +184,8 @@ Public Class frm_SpOpt
     encoderC = Encoder.Compression
     encValueC = EncoderValue.CompressionNone
     encoderF = Encoder.SaveFlag
-    ' These defaults stay in effect while a combo's index is 0 or still -1. cbo_tifCompr is never
+    ' These defaults stay in effect while a combo's index is 0 or still -1, except that the frame
+    ' combo then passes no save flag at all. cbo_tifCompr is never
     ' set on load, so the first TIF preview is uncompressed.
     encValueF = EncoderValue.ColorTypeCMYK
 
@@ -209,11 +210,17 @@ Public Class frm_SpOpt
     End Select
 
     encParamC = New EncoderParameter(encoderC, encValueC)
-    encParamF = New EncoderParameter(encoderF, encValueF)
     encParamsTIF.Param(0) = encParamC
-    encParamsTIF.Param(1) = encParamF
     Dim stream As New IO.MemoryStream
-    pic_ori.Image.Save(stream, encTIF, encParamsTIF)
+    If cbo_tifFrame.SelectedIndex > 0 Then
+      encParamF = New EncoderParameter(encoderF, encValueF)
+      encParamsTIF.Param(1) = encParamF
+      pic_ori.Image.Save(stream, encTIF, encParamsTIF)
+    Else
+      Dim encParamsC As New EncoderParameters(1)
+      encParamsC.Param(0) = encParamC
+      pic_ori.Image.Save(stream, encTIF, encParamsC)
+    End If
     pic_VorTIF.Image = New Bitmap(Image.FromStream(stream))
     Dim fsz As Single = stream.Length / 1024
     lbl_tifDatGrWert.Text = fsz.ToString("F2")
@@ -233,7 +240,9 @@ Public Class frm_SpOpt
       Case 1 ' Quantisierung
         Dim quantized As Bitmap = Quantisieren(bm)
         quantized.Save(stream, ImageFormat.Gif)
+        quantized.Dispose()
     End Select
+    bm.Dispose()
     pic_VorGIF.Image = Image.FromStream(stream)
     Dim fsz As Single = stream.Length / 1024
     lbl_gifDatGrWert.Text = fsz.ToString("F2")
