@@ -575,7 +575,11 @@ Public Class frm_grafBearb
                 boolAend = False
 
                 'Skalierte Grafik übernehmen und anzeigen
+                Dim imgAlt As Image = pic_Bearb.Image
                 pic_Bearb.Image = New Bitmap(_imgB, New Size(CInt(sngGrDatB(1)), CInt(sngGrDatB(2))))
+                If imgAlt IsNot Nothing AndAlso imgAlt IsNot _imgB AndAlso imgAlt IsNot _imgO AndAlso imgAlt IsNot _imgOriginal Then
+                    imgAlt.Dispose()
+                End If
                 ' The preview above is scaled from _imgB to the rounded pixel size. Sizing the box
                 ' to match lets the panel scroll over the whole image.
                 pic_Bearb.Size = New Size(CInt(sngGrDatB(1)), CInt(sngGrDatB(2)))
@@ -886,20 +890,22 @@ Public Class frm_grafBearb
 
         'Zurücksetzen notieren
         strAend.AppendLine("Änderungen zurücknehmen:")
-        If sngGrDatB(4) <> sngGrDatOriginal(1) Then
+        If strGrDatB(4) <> strGrDatOriginal(4) Then
             strAend.AppendLine("  Grafik zurückgesetzt auf: 'Keine Drehung (0°)'")
         End If
-        If sngGrDatB(5) <> sngGrDatOriginal(2) Then
+        If strGrDatB(5) <> strGrDatOriginal(5) Then
             strAend.AppendLine("  Grafik zurückgesetzt auf: 'Kein Kippen'")
         End If
         strAend.AppendLine("---------- ---------- ---------- ---------- ----------")
 
-        ' These assignments can raise the option handler. Its preview is then replaced by the
-        ' rebuild below.
+        ' Resetting under boolAend keeps the option handler from running. The preview is
+        ' replaced by the rebuild below.
+        boolAend = True
         opt_rot000.Checked = True
         strGrDatO(4) = "Keine Drehung (0°)"
         opt_rotKippNo.Checked = True
         strGrDatO(5) = "Kein Kippen"
+        boolAend = False
         btn_AendInfo.Enabled = True
 
         'Bearb-Daten zurücksetzen
@@ -922,6 +928,7 @@ Public Class frm_grafBearb
 
         'Grafikbearbeitungsdaten neu initialisieren
         Call Img_Ori_To_Bearb(1)
+        boolAendOhneUebernahme = False
         btn_rotUebern.Enabled = False
         btn_rotZurueck.Enabled = False
 
@@ -998,9 +1005,9 @@ Public Class frm_grafBearb
     ''' </summary>
     Private Sub Cbo_grEinh_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbo_grEinh.SelectedIndexChanged
 
-        ' Returns early when the unit index stored by the last GrafikDaten call is 0, or when no
+        ' Returns early when the width stored by the last GrafikDaten call is 0, or when no
         ' positive width is known yet.
-        If sngGrDatO(0) = 0 Then Exit Sub
+        If sngGrDatO(1) = 0 Then Exit Sub
         If sngGrDatB(1) <= 0 Then Exit Sub
 
         Dim ind As Integer = Me.cbo_grEinh.SelectedIndex
@@ -1316,7 +1323,9 @@ Public Class frm_grafBearb
                 End If
 
                 ' Replays a width change to run the full range check; a failure sets btn_OK.Tag.
+                Dim aendVorher As Boolean = boolAendOhneUebernahme
                 Call Nup_skalFelder_ValueChanged(nup_grBreiteBPixel, Nothing)
+                boolAendOhneUebernahme = aendVorher
 
                 If btn_OK.Tag = "Problem" Then
                     Me.DialogResult = Windows.Forms.DialogResult.None
@@ -1429,6 +1438,7 @@ Public Class frm_grafBearb
         manInf.Text = "Änderungsinfo (Historie)"
         manInf.txt_info.Text = strAend.ToString
         manInf.ShowDialog()
+        manInf.Dispose()
 
     End Sub
 
