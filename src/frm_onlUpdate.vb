@@ -329,7 +329,14 @@ Public Class frm_onlUpdate
                 dateiAdrInternet2 = dateiAdrInternet & "download/" & acZipDatei
                 dateiAdrLokal = laufendePrgVz & trennz & acZipDatei
                 If Not IstImVerzeichnis(laufendePrgVz, dateiAdrLokal) Then Continue For
-                Download(4, dateiAdrLokal, dateiAdrInternet2)
+                If Not Download(4, dateiAdrLokal, dateiAdrInternet2) Then
+                    lbl_Info.Text = "Info: Download Zusatzkomponenten für 'JaldaVo.exe' abgebrochen"
+                    btn_Status.Enabled = True
+                    btn_Update.Enabled = False
+                    btn_Schliessen.Enabled = True
+                    Cursor = Cursors.Default
+                    Exit Sub
+                End If
             Next
             dateiAdrInternet2 = dateiAdrInternet & "download/komp_version.txt"
             dateiAdrLokal = laufendePrgVz & trennz & "komp_version.txt"
@@ -408,12 +415,15 @@ Public Class frm_onlUpdate
         Dim prgBar As New ProgressBar
         Dim lbletBemerkung As New Label
         Dim zielDatei As IO.FileStream = Nothing
+        Dim swRes As HttpWebResponse = Nothing
+        Dim quelle As Stream = Nothing
+        Dim teilDatei As String = dateiLokal & ".part"
         Try
-            zielDatei = New IO.FileStream(dateiLokal, IO.FileMode.Create)
+            zielDatei = New IO.FileStream(teilDatei, IO.FileMode.Create)
             Dim wpfRead As HttpWebRequest = HttpWebRequest.Create(url)
             wpfRead.ReadWriteTimeout = 1000
-            Dim swRes As HttpWebResponse = wpfRead.GetResponse()
-            Dim quelle As Stream = wpfRead.GetResponse().GetResponseStream()
+            swRes = wpfRead.GetResponse()
+            quelle = swRes.GetResponseStream()
             Dim dateipuffer(999) As Byte
             Dim Groesse As Integer
             Select Case art
@@ -435,7 +445,7 @@ Public Class frm_onlUpdate
             End Select
             lbletBemerkung.Visible = False
             prgBar.Visible = True
-            prgBar.Maximum = swRes.ContentLength
+            prgBar.Maximum = Math.Max(swRes.ContentLength, 0)
             Do
                 Groesse = quelle.Read(dateipuffer, 0, 1000)
                 zielDatei.Write(dateipuffer, 0, Groesse)
@@ -447,9 +457,11 @@ Public Class frm_onlUpdate
             Loop Until Groesse = 0
             prgBar.Value = prgBar.Maximum
             lbletBemerkung.Text = "Download abgeschlossen"
-            retVal = True
             quelle.Close()
             zielDatei.Close()
+            If File.Exists(dateiLokal) Then File.Delete(dateiLokal)
+            File.Move(teilDatei, dateiLokal)
+            retVal = True
             lbletBemerkung.Visible = True
             prgBar.Visible = False
             lbletBemerkung.Refresh()
@@ -466,6 +478,11 @@ Public Class frm_onlUpdate
                                  MessageBoxIcon.Exclamation)
             lbletBemerkung.Text = "Problem"
             retVal = False
+        Finally
+            If quelle IsNot Nothing Then quelle.Close()
+            If swRes IsNot Nothing Then swRes.Close()
+            If zielDatei IsNot Nothing Then zielDatei.Close()
+            If Not retVal AndAlso File.Exists(teilDatei) Then File.Delete(teilDatei)
         End Try
         Return retVal
     End Function
@@ -556,9 +573,10 @@ Public Class frm_onlUpdate
         Dim retWert2 As String = ""
         Dim retStatus As String = ""
         Dim existDatei As Boolean = False
+        Dim response As HttpWebResponse = Nothing
         Try
             Dim request As HttpWebRequest = HttpWebRequest.Create(url)
-            Dim response As HttpWebResponse = request.GetResponse
+            response = request.GetResponse
             ' zu testzwecken
             existDatei = True
             Dim reader As IO.StreamReader
@@ -631,6 +649,8 @@ Public Class frm_onlUpdate
             retStatus = "NOK"
             retVal = False
             status = ex.Message
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
 
         If retStatus = "OK" Then
