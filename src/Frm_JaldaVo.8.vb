@@ -86,8 +86,7 @@ Partial Public Class Frm_JaldaVo
                     Rg.Tag = Frm_JaldaVo.GrafikStatus.GESPEICHERT
                     Dim i As Integer = 0
                     ' i counts positions in regArrSaveID up to the matching title. When no title
-                    ' matches, i ends equal to the list's count, and that value is then used as an
-                    ' index into regArrSavePath.
+                    ' matches, i ends equal to the list's count, and the active tab keeps its path.
                     For Each strId As String In regArrSaveID
                         ' Status-Wert aus regStatus anhand Register-Bezeichnung und Vergleich zu regArrId ermitteln
                         If strId = Rg.Text Then
@@ -111,7 +110,7 @@ Partial Public Class Frm_JaldaVo
                         ' characters. For example, "R01*" becomes "R01".
                         Rg.Text = Rg.Text.Substring(0, 3)
                     End If
-                    If Rg.Equals(aktReg) Then
+                    If Rg.Equals(aktReg) AndAlso i < regArrSaveID.Count Then
                         strDatNamReg = regArrSavePath(i)
                     End If
                 Next
