@@ -16,18 +16,22 @@ Partial Public Class Frm_Opt
             Case 0
                 hotkey_txt = cbo_HKScrHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKScrALT.Checked Then zusatzTASTE_ALT = 1
+                If chk_HKScrSTRG.Checked Then zusatzTASTE_STRG = 1
                 If chk_HKScrUMSCH.Checked Then zusatzTASTE_UMSCH = 4
             Case 1
                 hotkey_txt = cbo_HKWindHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKWindALT.Checked Then zusatzTASTE_ALT = 1
+                If chk_HKWindSTRG.Checked Then zusatzTASTE_STRG = 1
                 If chk_HKWindUMSCH.Checked Then zusatzTASTE_UMSCH = 4
             Case 2
                 hotkey_txt = cbo_HKElemHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKElemALT.Checked Then zusatzTASTE_ALT = 1
+                If chk_HKElemSTRG.Checked Then zusatzTASTE_STRG = 1
                 If chk_HKElemUMSCH.Checked Then zusatzTASTE_UMSCH = 4
             Case 3
                 hotkey_txt = cbo_HKAreaHotKey.SelectedItem.ToString.Substring(0, 2)
                 If chk_HKAreaALT.Checked Then zusatzTASTE_ALT = 1
+                If chk_HKAreaSTRG.Checked Then zusatzTASTE_STRG = 1
                 If chk_HKAreaUMSCH.Checked Then zusatzTASTE_UMSCH = 4
         End Select
         ' Alt gives 1, Strg is multiplied by 2 and Umschalt is already 4, as in Frm_JaldaVo.
@@ -45,9 +49,9 @@ Partial Public Class Frm_Opt
     End Sub
     Private Sub RegisterGlobalHotKey(ind As Integer, hotkey As System.Windows.Forms.Keys, modifiers As Integer)
         Try
-            ' The name depends only on the calling thread's id (8 hex digits) and the main form's
-            ' name.
-            Dim AtomName As String = System.Threading.Thread.CurrentThread.ManagedThreadId.ToString("X8") & Frm_JaldaVo.Name
+            ' The name depends on the calling thread's id (8 hex digits), the main form's name and
+            ' ind, so each screenshot kind gets its own id.
+            Dim AtomName As String = System.Threading.Thread.CurrentThread.ManagedThreadId.ToString("X8") & Frm_JaldaVo.Name & ind.ToString
             ' The atom becomes the hotkey id. 0 means GlobalAddAtom failed.
             _hotKeyID(ind) = Cls_API.GlobalAddAtom(AtomName)
             If _hotKeyID(ind) = 0 Then Call FehlerAnzeigen(ind, Err.LastDllError)
