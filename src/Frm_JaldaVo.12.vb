@@ -554,14 +554,13 @@ Partial Public Class Frm_JaldaVo
                 'Platzhalter durch den Pfad der temporären Datei ersetzen
                 If strParam.Contains("#DATEI#") Then
                     ' Only the first "#DATEI#" is replaced, and 7 is the placeholder's length.
-                    ' With the default parameter "#DATEI#" and a handover file of
-                    ' C:\s\JaldaVo_Uebergabe.png, strParam becomes "C:\s\JaldaVo_Uebergabe.png"
-                    ' in quotes, so a path with spaces stays one argument. When there is no image,
-                    ' strDatei is empty and the placeholder is simply removed.
+                    ' Only the file path is quoted, so a path with spaces stays one argument and
+                    ' "-open #DATEI#" gives -open "C:\s\JaldaVo_Uebergabe.png". When there is no
+                    ' image, strDatei is empty and the placeholder becomes "".
                     Dim intPos As Integer = strParam.IndexOf("#DATEI#")
                     Dim intEnde As Integer = intPos + 7
-                    Dim strNeu As String = strParam.Substring(0, intPos) & strDatei & strParam.Substring(intEnde)
-                    strParam = """" & strNeu & """"
+                    Dim strNeu As String = strParam.Substring(0, intPos) & """" & strDatei & """" & strParam.Substring(intEnde)
+                    strParam = strNeu
                 End If
                 Process.Start(strProgPfad, strParam)
             End If
