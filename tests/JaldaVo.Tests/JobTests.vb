@@ -1,11 +1,11 @@
 Imports JaldaVo
 
-''' <summary>Die übrigen Jobs aus shared/JOBS.md, je ein Test über das Hauptfenster.</summary>
+''' <summary>Die übrigen Aufgaben des Programms, je ein Test über das Hauptfenster.</summary>
 <Collection("Oberflaeche")>
 Public Class JobTests
 
     <Fact>
-    Public Sub Job02_Optionen_OK_uebernimmt_Einstellung()
+    Public Sub Optionen_OK_uebernimmt_Einstellung()
         Dim frm = ErsterStart()
         Dim zurueckgesetzt As Boolean
         Dim titel As New List(Of String)
@@ -40,7 +40,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_Warmstart_oeffnet_gesicherte_Grafik_der_letzten_Sitzung()
+    Public Sub Warmstart_oeffnet_gesicherte_Grafik_der_letzten_Sitzung()
         Dim ordner As String = NeuerOrdner()
         Dim frm = ErsterStartIn(ordner)
         Screenshot(frm)
@@ -55,7 +55,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_Screenshot_Bildschirm_mit_Countdown_in_Register()
+    Public Sub Screenshot_Bildschirm_mit_Countdown_in_Register()
         Dim frm = ErsterStart()
         Antworten(Abwarten(Of frm_CountDown)())
         Ausfuehren(Sub()
@@ -69,7 +69,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job08_Screenshot_Art_und_Optionen_aus_den_Dialogen()
+    Public Sub Screenshot_Art_und_Optionen_aus_den_Dialogen()
         Dim frm = ErsterStart()
         Antworten(Mit(Of Frm_ScrArt)(Sub(d)
                                          d.opt_ScrArea.Checked = True
@@ -90,7 +90,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job13_15_Skalieren_Drehen_Rueckgaengig_Wiederholen()
+    Public Sub Skalieren_Drehen_Rueckgaengig_Wiederholen()
         Dim ordner As String = NeuerOrdner()
         Dim frm = ErsterStart(BildDatei(ordner, 40, 30))
         'zweite Grafik im markierten Register [001]: Rückgängig bleibt in diesem Register
@@ -129,7 +129,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job14_Grafikinfo_nennt_die_Groesse()
+    Public Sub Grafikinfo_nennt_die_Groesse()
         'Screenshot: eine neue Bitmap hat unter Mono 0 dpi, die Millimeter gelten dann für 96 dpi
         Dim frm = ErsterStart()
         Screenshot(frm)
@@ -147,7 +147,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job16_Zoom_ueber_Menue_und_Plus_Minus()
+    Public Sub Zoom_ueber_Menue_und_Plus_Minus()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         Dim groesse As Func(Of Size) = Function() Ausfuehren(Function() CType(frm.tab_scr.SelectedTab.Controls(0).Controls(0), PictureBox).Size)
         Ausfuehren(Sub() frm.mnu_ScrZ0100.PerformClick())
@@ -162,7 +162,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job20_Register_neu_markieren_loeschen()
+    Public Sub Register_neu_markieren_loeschen()
         Dim frm = ErsterStart()
         Dim anzahl As Func(Of Integer) = Function() Ausfuehren(Function() frm.tab_scr.TabCount)
         Dim vorher As Integer = anzahl()
@@ -195,7 +195,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job28_29_30_Bildschirme_Kurzinfo_und_Info()
+    Public Sub Bildschirme_Kurzinfo_und_Info()
         Dim ordner As String = NeuerOrdner()
         Dim frm = ErsterStartIn(ordner)
         Dim info As String = Nothing
@@ -221,7 +221,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job25_Drucken_Seitenansicht_Seite_einrichten()
+    Public Sub Drucken_Seitenansicht_Seite_einrichten()
         'Drucker: CUPS mit cups-pdf (.ci/run), die PDF-Dateien landen in ~/PDF
         Dim pdfOrdner As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim zaehlen As Func(Of Integer) = Function() If(Directory.Exists(pdfOrdner), Directory.GetFiles(pdfOrdner, "*.pdf").Length, 0)
@@ -265,7 +265,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_Auswahlrahmen_Zuschneiden_neues_Register_Band_ausschneiden()
+    Public Sub Auswahlrahmen_Zuschneiden_neues_Register_Band_ausschneiden()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         RahmenAufziehen(frm, 5, 5, 25, 20)
         Ausfuehren(Sub() frm.tb_ScrRbTab.PerformClick())
@@ -288,7 +288,7 @@ Public Class JobTests
         Assert.Empty(Unerwartet)
     End Sub
     <Fact>
-    Public Sub Job11_Risslinie_Einstellungen_ueber_Menue()
+    Public Sub Risslinie_Einstellungen_ueber_Menue()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         Antworten(Mit(Of frm_risslinie)(Sub(d)
                                             d.lst_RissAuswahl.SelectedItem = "Gezackte Linie"
@@ -301,7 +301,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_Magnet_Ecke_zieht_den_Rahmen_in_die_Ecke()
+    Public Sub Magnet_Ecke_zieht_den_Rahmen_in_die_Ecke()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         RahmenAufziehen(frm, 2, 2, 20, 15, Sub() frm.mnu_ScrMagEcke.PerformClick())
         Ausfuehren(Sub() frm.tb_ScrRbTab.PerformClick())
@@ -312,7 +312,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job17_18_Gitter_Symbolleisten()
+    Public Sub Gitter_Symbolleisten()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         Ausfuehren(Sub()
                        frm.tb_AnsGitter.Checked = True
@@ -328,7 +328,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job21_Grafik_per_Drag_and_Drop_oeffnen()
+    Public Sub Grafik_per_Drag_and_Drop_oeffnen()
         Dim frm = ErsterStart()
         Dim bild As String = BildDatei(NeuerOrdner(), 40, 30)
         Ablegen(frm, bild)
@@ -343,7 +343,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job26_Kopieren_Ausschneiden_und_Rueckgaengig()
+    Public Sub Kopieren_Ausschneiden_und_Rueckgaengig()
         Dim frm = ErsterStart(BildDatei(NeuerOrdner(), 40, 30))
         'die Abfrage der Zwischenablage (Zeitgeber) bleibt danach ohne Meldung
         Dim abfrage = GetType(Frm_JaldaVo).GetMethod("TmClp_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -368,7 +368,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_Bereich_Screenshot_mit_zwei_Klicks()
+    Public Sub Bereich_Screenshot_mit_zwei_Klicks()
         Dim frm = ErsterStart()
         Antworten(Abwarten(Of frm_CountDown)(),
                   Mit(Of frm_Screen)(Sub(d)
@@ -396,7 +396,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_Hotkey_Nachricht_an_frm_HK_startet_Bildschirm_Screenshot()
+    Public Sub Hotkey_Nachricht_an_frm_HK_startet_Bildschirm_Screenshot()
         Dim frm = ErsterStart()
         Dim hk = CType(GetType(Frm_JaldaVo).GetField("addedHandlerWindowHKScreen", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), frm_HK)
         Dim wndProc = GetType(frm_HK).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -413,7 +413,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job27_Externes_Programm_erhaelt_die_Grafik()
+    Public Sub Externes_Programm_erhaelt_die_Grafik()
         Dim ordner As String = NeuerOrdner()
         Dim ausgabe As String = Path.Combine(ordner, "argument.txt")
         Dim skript As String = Path.Combine(ordner, "extern.sh")

@@ -1,6 +1,6 @@
 Imports JaldaVo
 
-''' <summary>Job 22-24: Speichern-Dialog frm_Save mit Favoriten, Vergleich und Reihenfolge.</summary>
+''' <summary>Speichern-Dialog frm_Save mit Favoriten, Vergleich und Reihenfolge.</summary>
 <Collection("Oberflaeche")>
 Public Class SpeichernTests
 

@@ -1,4 +1,4 @@
-''' <summary>Job 1: Start und Beenden mit den Einstellungen.</summary>
+''' <summary>Start und Beenden mit den Einstellungen.</summary>
 <Collection("Oberflaeche")>
 Public Class StartTests
 

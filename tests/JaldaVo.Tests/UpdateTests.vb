@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports JaldaVo
 
-''' <summary>Job 31: Online-Update gegen den Ersatz-Update-Server aus stubs/UpdateServer.</summary>
+''' <summary>Online-Update gegen den Ersatz-Update-Server aus stubs/UpdateServer.</summary>
 <Collection("Oberflaeche")>
 Public Class UpdateTests
 
