@@ -559,8 +559,7 @@ Partial Public Class Frm_JaldaVo
                     ' image, strDatei is empty and the placeholder becomes "".
                     Dim intPos As Integer = strParam.IndexOf("#DATEI#")
                     Dim intEnde As Integer = intPos + 7
-                    Dim strNeu As String = strParam.Substring(0, intPos) & """" & strDatei & """" & strParam.Substring(intEnde)
-                    strParam = strNeu
+                    strParam = strParam.Substring(0, intPos) & """" & strDatei & """" & strParam.Substring(intEnde)
                 End If
                 Process.Start(strProgPfad, strParam)
             End If

@@ -137,12 +137,8 @@ Partial Public Class Frm_JaldaVo
         ' nr is redirected to that tab, so the labels and checks below refer to the clicked tab
         ' rather than the selected one.
         If kontextMenue Then        'Kontext-Menü zur Bildschirmausgabe
-            'Check ob zugewiesenes Register das aktuelle Register ist
-            If nr = aktRegVorschau Then
-                cnm_Wechsel.Enabled = False
-            End If
             nurControls = False
-            'aktive Controls freigeben
+            'aktive Controls freigeben, außer für das aktuelle Register
             cnm_Wechsel.Enabled = (nr <> aktRegVorschau)
             'Check ob zugewiesenes Register markiert werden kann
             If nr = aktRegVorschau Then        'aktuelles Register angeklickt

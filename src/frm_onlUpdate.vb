@@ -325,22 +325,18 @@ Public Class frm_onlUpdate
         End If
         ' zus komponentenzip-Dateien
         If chk_UpdateZus.Checked = True Then
+            ' A failed component download skips komp_version.txt and ends in the abort below.
+            Dim kompGeladen As Boolean = True
             For Each acZipDatei In kompMitExt
                 dateiAdrInternet2 = dateiAdrInternet & "download/" & acZipDatei
                 dateiAdrLokal = laufendePrgVz & trennz & acZipDatei
                 If Not IstImVerzeichnis(laufendePrgVz, dateiAdrLokal) Then Continue For
-                If Not Download(4, dateiAdrLokal, dateiAdrInternet2) Then
-                    lbl_Info.Text = "Info: Download Zusatzkomponenten für 'JaldaVo.exe' abgebrochen"
-                    btn_Status.Enabled = True
-                    btn_Update.Enabled = False
-                    btn_Schliessen.Enabled = True
-                    Cursor = Cursors.Default
-                    Exit Sub
-                End If
+                kompGeladen = Download(4, dateiAdrLokal, dateiAdrInternet2)
+                If Not kompGeladen Then Exit For
             Next
             dateiAdrInternet2 = dateiAdrInternet & "download/komp_version.txt"
             dateiAdrLokal = laufendePrgVz & trennz & "komp_version.txt"
-            If Download(5, dateiAdrLokal, dateiAdrInternet2) Then
+            If kompGeladen AndAlso Download(5, dateiAdrLokal, dateiAdrInternet2) Then
                 lbl_Info.Text = "Info: Download Zusatzkomponenten für 'JaldaVo.exe' abgeschlossen"
             Else
                 lbl_Info.Text = "Info: Download Zusatzkomponenten für 'JaldaVo.exe' abgebrochen"
