@@ -207,7 +207,7 @@ Public Class Cls_API
     '
     'erzeugt eine Struktur für Dateiinformationen
     '
-    Dim hIcon As Integer
+    Dim hIcon As IntPtr
     Dim iIcon As Integer
     Dim dwAttributes As Integer
     <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=260)> Dim szDisplayName As String

@@ -28,13 +28,13 @@ Public Class Cls_FileInfo
     Dim sfi As New Cls_API.SHFILEINFO()
     ' shell32 fehlt außerhalb von Windows: dann ohne Symbol (SmallIcon bleibt Nothing)
     Try
-      Cls_API.SHGetFileInfo(path, 0, sfi, Len(sfi), Cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or Cls_API.SHGetFileInfoConstants.SHGFI_ICON Or Cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
+      Cls_API.SHGetFileInfo(path, 0, sfi, Runtime.InteropServices.Marshal.SizeOf(sfi), Cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or Cls_API.SHGetFileInfoConstants.SHGFI_ICON Or Cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
     Catch ex As DllNotFoundException
       Return
     Catch ex As EntryPointNotFoundException
       Return
     End Try
-    Dim icon As New System.IntPtr(sfi.hIcon)
+    Dim icon As System.IntPtr = sfi.hIcon
     SmallIcon = Bitmap.FromHicon(icon)
     ' The icon from SHGetFileInfo belongs to the caller, and the handle must stay valid until
     ' FromHicon has run.

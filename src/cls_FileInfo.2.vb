@@ -27,8 +27,8 @@ Public Class cls_FileInfo
         LastChanged = fi.LastWriteTime
         Dim hFileInfo As IntPtr
         Dim finfo As New cls_API.SHFILEINFO
-        cls_API.SHGetFileInfo(path, 0, finfo, Len(finfo), cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or cls_API.SHGetFileInfoConstants.SHGFI_ICON Or cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
-        hFileInfo = New IntPtr(finfo.hIcon)
+        cls_API.SHGetFileInfo(path, 0, finfo, Runtime.InteropServices.Marshal.SizeOf(finfo), cls_API.SHGetFileInfoConstants.SHGFI_TYPENAME Or cls_API.SHGetFileInfoConstants.SHGFI_ICON Or cls_API.SHGetFileInfoConstants.SHGFI_SMALLICON)
+        hFileInfo = finfo.hIcon
         SmallIcon = Bitmap.FromHicon(hFileInfo)
         cls_API.DestroyIcon(hFileInfo)
     End Sub
