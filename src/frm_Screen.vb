@@ -318,6 +318,7 @@ Public Class frm_Screen
                 New Rectangle(0, 0, intB, intH), GraphicsUnit.Pixel)        'Bild anzeigen (Ausschnitt!)
 
                 .DrawString(mPFK.X.ToString & " / " & mPFK.Y.ToString, fnt, Brushes.Black, ptSt.X + 125, ptSt.Y + intHo - 14)
+                fnt.Dispose() : penRahmen.Dispose() : gmp.Dispose() : bmp.Dispose()
             End If
         End With
     End Sub

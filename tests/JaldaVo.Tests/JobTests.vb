@@ -370,8 +370,16 @@ Public Class JobTests
     <Fact>
     Public Sub Bereich_Screenshot_mit_zwei_Klicks()
         Dim frm = ErsterStart()
+        Dim zuwachs As Long
         Antworten(Abwarten(Of frm_CountDown)(),
                   Mit(Of frm_Screen)(Sub(d)
+                                         'Jedes Neuzeichnen gibt sein Zoom-Bild wieder frei
+                                         Dim vorher = Process.GetCurrentProcess().WorkingSet64
+                                         For i = 1 To 400
+                                             Cursor.Position = New Point(100 + i Mod 200, 100)
+                                             d.pic_Scr.Refresh()
+                                         Next
+                                         zuwachs = Process.GetCurrentProcess().WorkingSet64 - vorher
                                          'Auswahl ohne Höhe: die Auswahl beginnt von vorn
                                          Cursor.Position = New Point(100, 100)
                                          Maus(d.pic_Scr, "Down", 100, 100)
@@ -391,6 +399,7 @@ Public Class JobTests
                    End Sub)
         'Ausschnitt ohne Rahmenlinien (Standard): eine Linie weniger je Richtung
         Assert.Equal(New Size(199, 149), AktuelleGrafik(frm).Size)
+        Assert.InRange(zuwachs, Long.MinValue, 40000000L)
         Beenden(frm)
         Assert.Empty(Unerwartet)
     End Sub
